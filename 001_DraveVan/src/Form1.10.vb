@@ -1,0 +1,813 @@
+Imports System.IO
+
+Partial Friend Class Form1
+    Inherits System.Windows.Forms.Form
+
+    'location of the Logfile
+
+    ' General vars
+
+    'vars Main logging
+
+    'vars speed reading
+
+    ' Var RTO
+
+    ' Variables for the final left and right Brakepressure
+
+        ' Declaration of variables for use with the AFDX
+
+
+    Friend WithEvents Custom As System.Windows.Forms.Timer
+
+
+#Region "AB settings at start"
+
+    ''' <summary>
+    ''' Autobrake pressure is computed only while ABActive is set and abDisarm is clear. Otherwise
+    ''' nothing is written and the Byte result is 0. Callers should read brakePressL and brakePressR
+    ''' rather than the return value.
+    ''' </summary>
+    Public Function BrakepressureAB() As Byte
+        Dim Distance As Single
+        'Calculation of the final brakepressure
+        If ABActive = True And abDisarm = False Then
+            Braking = True
+            ' The target is taken from the FeetperSecond table in tenths and then reduced by 6 %
+            ' for each step of Rain plus RainType. For example, 60 with Rain+RainType = 2 gives
+            ' 6.0 - 6.0*0.12 = 5.28, which is then scaled by the runway factor.
+            Distance = (FeetperSecond(TypeMode, AutoBrakeSwitch) / 10) - (FeetperSecond(TypeMode, AutoBrakeSwitch) / 10 * ((Rain + RainType) * 0.06))
+            Distance = Distance * sloped(icaoCondition)
+            ' Each call moves brakecorrect one step toward the target, so how fast pressure
+            ' responds depends on how often this function is called. The step is upward while
+            ' AccCorrected is below the target and downward otherwise, bounded by MaxPress and
+            ' MinPress for the current position.
+            If AccCorrected < Distance Then
+                If brakecorrect >= MaxPress(AutobrakePosition + 4) Then
+                    brakecorrect = MaxPress(AutobrakePosition + 4)
+                Else
+                    brakecorrect += 1
+                End If
+            Else
+                If brakecorrect < MinPress(AutobrakePosition + 4) Then
+                    brakecorrect = MinPress(AutobrakePosition + 4)
+                Else
+                    brakecorrect -= 1
+                End If
+            End If
+            ' Each side's skid value is subtracted separately, then the result is clamped to
+            ' 0..200. Unlike the manual paths, the runway factor is not applied here.
+            brakePressL = (BasePress(TypeMode, AutobrakePosition) + brakecorrect) - LeftSkid
+            brakePressR = (BasePress(TypeMode, AutobrakePosition) + brakecorrect) - RightSkid
+
+            If brakePressL < 0 Then
+                brakePressL = 0
+            End If
+            If brakePressR < 0 Then
+                brakePressR = 0
+            End If
+
+            If brakePressL >= 200 Then
+                brakePressL = 200
+            End If
+            If brakePressR >= 200 Then
+                brakePressR = 200
+            End If
+            Return brakePressL
+        End If
+    End Function
+
+    ''' <summary>
+    ''' This function has no Return statement, so it always returns 0. The output is carried in
+    ''' brakePressL and brakePressR, and in leftPress and rightPress.
+    ''' </summary>
+    Public Function BrakepressureMan() As Byte
+        ' Decide how to set the brakepressure in that case
+        If ABActive = True Then
+            abDisarm = True
+            If CheckBox5.Checked = False Then
+                DisarmSound()
+            End If
+            If TypeMode = 3 Then
+                DisarmSnd747.Start()
+            End If
+            ABActive = False
+            RtoOk = False
+            rtoSet = False
+            landed = False
+            rtoFree = False
+            airborn = False
+        End If
+
+        Braking = True
+
+        ManBrake = True
+
+        If CheckBox4.Checked = False Then   'Pedal adv ON
+            If brakeAxisUsage = True Then
+                'Calculation of the final brakepressure
+                If Rain Then
+                    If leftPedalValue > 100 Then
+                        ' Pedal travel above 100 is scaled by 1/(Rain+RainType)+0.3, and no runway
+                        ' factor is applied. For example, pedal 160 with Rain+RainType = 2 gives
+                        ' 100 + 60*0.8 = 148, less the skid value.
+                        brakePressL = CInt(100 + ((leftPedalValue - 100) * ((1 / (Rain + RainType)) + 0.3)) - LeftSkid)
+                    Else
+                        brakePressL = CInt(((leftPedalValue * 0.9) - LeftSkid) * sloped(icaoCondition))
+                    End If
+
+                    If rightPedalValue > 100 Then
+                        brakePressR = CInt(100 + ((rightPedalValue - 100) * ((1 / (Rain + RainType)) + 0.3)) - RightSkid)
+                    Else
+                        brakePressR = CInt(((rightPedalValue * 0.9) - RightSkid) * sloped(icaoCondition))
+                    End If
+                Else
+                    brakePressL = CInt((leftPedalValue - LeftSkid) * sloped(icaoCondition))
+                    brakePressR = CInt((rightPedalValue - RightSkid) * sloped(icaoCondition))
+                End If
+
+                ' These hold the raw pedal values, not the corrected pressures. CByte raises
+                ' OverflowException if a value falls outside 0..255.
+                leftPress = CByte(leftPedalValue)
+                rightPress = CByte(rightPedalValue)
+
+                If brakePressL < 0 Then
+                    brakePressL = 0
+                End If
+                If brakePressR < 0 Then
+                    brakePressR = 0
+                End If
+
+                If brakePressL >= 200 Then
+                    brakePressL = 200
+                End If
+                If brakePressR >= 200 Then
+                    brakePressR = 200
+                End If
+            End If
+        Else  'Pedal adv OFF
+            ' The closed loop runs when both toe brakes are pressed, or when either one is pressed
+            ' and CheckBox3 is set. It aims for ToeBase/10 + groundSpeed*0.03. For example,
+            ' ToeBase 50 at groundSpeed 100 gives 5.0 + 3.0 = 8.0.
+            If (Brake2In = True And Brake1In = True) OrElse ((Brake2In Or Brake1In) And CheckBox3.Checked) Then
+                If AccCorrected < ((ToeBase / 10) + ((groundSpeed * 0.03))) Then
+                    If brakecorrect >= 95 Then
+                        brakecorrect = 95
+                    Else
+                        brakecorrect += 1
+                    End If
+                End If
+
+                ' When AccCorrected equals the target exactly, neither step runs and brakecorrect
+                ' stays unchanged.
+                If AccCorrected > ((ToeBase / 10) + ((groundSpeed * 0.03))) Then
+                    If brakecorrect < -30 Then
+                        brakecorrect = -30
+                    Else
+                        brakecorrect -= 1
+                    End If
+                End If
+
+            ElseIf CheckBox3.Checked = False Then
+
+                ' With CheckBox3 clear, the fixed PressA and PressB values are used. PressA goes
+                ' to the side whose input is set. If Brake1In is not set, the else branch applies,
+                ' which includes the case where no input is set at all.
+                If Brake1In Then
+                    brakePressL = CInt(PressA * sloped(icaoCondition))
+                    brakePressR = CInt(PressB * sloped(icaoCondition))
+                Else
+                    brakePressL = CInt(PressB * sloped(icaoCondition))
+                    brakePressR = CInt(PressA * sloped(icaoCondition))
+                End If
+                ' Leaving here skips the 0..200 clamp and leaves leftPress and rightPress
+                ' unchanged.
+                Exit Function
+            End If
+
+            'Calculation of the final brakepressure brakePressL
+            brakePressL = CInt(((BasePress(TypeMode, 1) + brakecorrect) - LeftSkid) * sloped(icaoCondition))
+            brakePressR = CInt(((BasePress(TypeMode, 1) + brakecorrect) - RightSkid) * sloped(icaoCondition))
+
+            If brakePressL < 0 Then
+                brakePressL = 0
+            End If
+            If brakePressR < 0 Then
+                brakePressR = 0
+            End If
+
+            If brakePressL >= 200 Then
+                brakePressL = 200
+            End If
+            If brakePressR >= 200 Then
+                brakePressR = 200
+            End If
+
+            ' wrting values to public ititializated var
+            leftPress = CByte(brakePressL)
+            rightPress = CByte(brakePressR)
+        End If
+    End Function
+
+    ' Modified Function dedicated for AB take off mode
+
+    Public Function BrakepressureAbMan() As Byte
+        ' Decide how to set the brakepressure in that case
+        If ABActive = True Then
+            abDisarm = True
+            If CheckBox5.Checked = False Then
+                DisarmSound()
+            End If
+            If TypeMode = 3 Then
+                DisarmSnd747.Start()
+            End If
+            ABActive = False
+            RtoOk = False
+            rtoSet = False
+            landed = False
+            rtoFree = False
+            airborn = False
+        End If
+
+        Braking = True
+
+        ManBrake = True
+
+        If CheckBox4.Checked = False Then   'Pedal adv ON
+            If brakeAxisUsage = True Then
+                'Calculation of the final brakepressure
+                If Rain Then
+                    If leftPedalValue > 100 Then
+                        brakePressL = CInt(100 + ((leftPedalValue - 100) * ((1 / (Rain + RainType)) + 0.3)) - LeftSkid)
+                    Else
+                        brakePressL = CInt(((leftPedalValue * 0.9) - LeftSkid) * sloped(icaoCondition))
+                    End If
+
+                    If rightPedalValue > 100 Then
+                        brakePressR = CInt(100 + ((rightPedalValue - 100) * ((1 / (Rain + RainType)) + 0.3)) - RightSkid)
+                    Else
+                        brakePressR = CInt(((rightPedalValue * 0.9) - RightSkid) * sloped(icaoCondition))
+                    End If
+                Else
+                    brakePressL = CInt((leftPedalValue - LeftSkid) * sloped(icaoCondition))
+                    brakePressR = CInt((rightPedalValue - RightSkid) * sloped(icaoCondition))
+                End If
+
+                leftPress = CByte(leftPedalValue)
+                rightPress = CByte(rightPedalValue)
+
+                If brakePressL < 0 Then
+                    brakePressL = 0
+                End If
+                If brakePressR < 0 Then
+                    brakePressR = 0
+                End If
+
+                If brakePressL >= 200 Then
+                    brakePressL = 200
+                End If
+                If brakePressR >= 200 Then
+                    brakePressR = 200
+                End If
+            End If
+
+
+        Else  'Pedal adv OFF
+            If (Brake2In = True And Brake1In = True) OrElse ((Brake2In Or Brake1In) And CheckBox3.Checked) Then
+                If AccCorrected < ((ToeBase / 10) + ((groundSpeed * 0.03))) Then
+                    If brakecorrect >= 97 Then
+                        brakecorrect = 97
+                    Else
+                        brakecorrect += 1
+                    End If
+                End If
+
+                If AccCorrected > ((ToeBase / 10) + ((groundSpeed * 0.03))) Then
+                    If brakecorrect < -30 Then
+                        brakecorrect = -30
+                    Else
+                        brakecorrect -= 1
+                    End If
+                End If
+
+            ElseIf CheckBox3.Checked = False Then
+
+                If Brake1In Then
+                    brakePressL = PressA
+                    brakePressR = PressB
+                Else
+                    brakePressL = PressB
+                    brakePressR = PressA
+                End If
+                Exit Function
+            End If
+
+            'Calculation of the final brakepressure brakePressL
+            brakePressL = CInt(((BasePress(TypeMode, 0) + brakecorrect) - LeftSkid) * sloped(icaoCondition))
+            brakePressR = CInt(((BasePress(TypeMode, 0) + brakecorrect) - RightSkid) * sloped(icaoCondition))
+
+            If brakePressL < 0 Then
+                brakePressL = 0
+            End If
+            If brakePressR < 0 Then
+                brakePressR = 0
+            End If
+
+
+            If brakePressL >= 200 Then
+                brakePressL = 200
+            End If
+            If brakePressR >= 200 Then
+                brakePressR = 200
+            End If
+
+            ' wrting values to public ititializated var
+            leftPress = CByte(brakePressL)
+            rightPress = CByte(brakePressR)
+        End If
+
+    End Function
+#End Region
+
+#Region "Radioboxselections"
+
+    ''' <summary>
+    ''' Every radio button is wired here, and only the checked one runs its setter. CheckBox11 is
+    ''' enabled only for the 747.
+    ''' </summary>
+    Private Sub GroupBox1_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton1.Click, RadioButton2.Click, RadioButton3.Click, RadioButton4.Click, RadioButton5.Click, RadioButton6.Click, RadioButton7.Click, RadioButton8.Click
+        If RadioButton1.Checked Then
+            Set737()
+        End If
+        If RadioButton2.Checked Then
+            Set777()
+        End If
+        If RadioButton3.Checked Then
+            Set747()
+        End If
+        If RadioButton4.Checked Then
+            Set320()
+        End If
+        If RadioButton5.Checked Then
+            SetCustom1()
+        End If
+        If RadioButton6.Checked Then
+            SetCustom2()
+        End If
+        If RadioButton7.Checked Then
+            SetCustom3()
+        End If
+        If RadioButton8.Checked Then
+            SetCustom4()
+        End If
+        CheckBox11.Enabled = RadioButton3.Checked
+    End Sub
+
+
+    Public Function Set737()
+        TypeMode = 1
+        Panel1.Visible = True
+        Panel3.Visible = False
+
+        Label83.Text = "AB-1"
+        Label52.Text = "AB-2"
+        Label79.Text = "AB-3"
+        Label80.Text = "MAX"
+
+        Label81.Visible = False
+        Label82.Visible = False
+
+        ResetCustomButton()
+
+        Prog_320.Stop()
+        Prog_737.Start()
+        Prog_747.Stop()
+        Custom.Stop()
+        Return TypeMode
+    End Function
+
+
+    ''' <summary>
+    ''' This uses the same Prog_737 timer as the 737. Only TypeMode 2 separates the two in the
+    ''' tables.
+    ''' </summary>
+    Public Function Set777()
+        TypeMode = 2
+        Panel1.Visible = True
+        Panel3.Visible = False
+
+        Label83.Text = "AB-1"
+        Label52.Text = "AB-2"
+        Label79.Text = "AB-3"
+        Label80.Text = "MAX"
+
+        Label81.Visible = False
+        Label82.Visible = False
+
+        ResetCustomButton()
+
+        Prog_320.Stop()
+        Prog_737.Start()
+        Prog_747.Stop()
+        Custom.Stop()
+        Return TypeMode
+    End Function
+
+
+    ''' <summary>
+    ''' The 747 has six selector positions: DIS, AB-1..AB-4 and MAX. That is why Label81 and Label82
+    ''' are shown only for this type.
+    ''' </summary>
+    Public Function Set747()
+        TypeMode = 3
+        Label83.Text = "DIS"
+        Label52.Text = "AB-1"
+        Label79.Text = "AB-2"
+        Label80.Text = "AB-3"
+        Label81.Text = "AB-4"
+        Label82.Text = "MAX"
+
+        Label81.Visible = True
+        Label82.Visible = True
+
+        Panel1.Visible = True
+        Panel3.Visible = False
+
+
+        ResetCustomButton()
+        Prog_320.Stop()
+        Prog_737.Stop()
+        Prog_747.Start()
+        Custom.Stop()
+        Return TypeMode
+    End Function
+
+
+    ''' <summary>
+    ''' The A320 shows Panel3 in place of Panel1 and leaves the AB labels untouched.
+    ''' </summary>
+    Public Function Set320()
+
+        TypeMode = 4
+
+        Panel1.Visible = False
+        Panel3.Visible = True
+
+        ResetCustomButton()
+        Prog_320.Start()
+        Prog_737.Stop()
+        Prog_747.Stop()
+        Custom.Stop()
+        Return TypeMode
+    End Function
+
+
+    ''' <summary>
+    ''' Custom types use TypeMode 5..8, which index AcNameCustom and the table rows directly.
+    ''' </summary>
+    Public Function SetCustom1() As Object
+        TypeMode = 5
+        Panel1.Visible = True
+        Panel3.Visible = False
+
+        RadioButton5.Text = AcNameCustom(5)
+
+        Label83.Text = "AB-1"
+        Label52.Text = "AB-2"
+        Label79.Text = "AB-3"
+        Label80.Text = "MAX"
+
+        Label81.Visible = False
+        Label82.Visible = False
+
+        SetCustomBoxes()
+
+        Prog_320.Stop()
+        Prog_737.Stop()
+        Prog_747.Stop()
+        Custom.Start()
+        Return TypeMode
+    End Function
+
+
+    Public Function SetCustom2() As Object
+        TypeMode = 6
+        Panel1.Visible = True
+        Panel3.Visible = False
+
+        RadioButton6.Text = AcNameCustom(6)
+
+        Label83.Text = "AB-1"
+        Label52.Text = "AB-2"
+        Label79.Text = "AB-3"
+        Label80.Text = "MAX"
+
+        Label81.Visible = False
+        Label82.Visible = False
+
+        SetCustomBoxes()
+
+        Prog_320.Stop()
+        Prog_737.Stop()
+        Prog_747.Stop()
+        Custom.Start()
+        Return TypeMode
+    End Function
+
+
+    Public Function SetCustom3() As Object
+        TypeMode = 7
+        Panel1.Visible = True
+        Panel3.Visible = False
+
+        RadioButton7.Text = AcNameCustom(7)
+
+        Label83.Text = "AB-1"
+        Label52.Text = "AB-2"
+        Label79.Text = "AB-3"
+        Label80.Text = "MAX"
+
+        Label81.Visible = False
+        Label82.Visible = False
+
+        SetCustomBoxes()
+
+        Prog_320.Stop()
+        Prog_737.Stop()
+        Prog_747.Stop()
+        Custom.Start()
+        Return TypeMode
+    End Function
+
+
+    Public Function SetCustom4() As Object
+        TypeMode = 8
+        Panel1.Visible = True
+        Panel3.Visible = False
+
+        RadioButton8.Text = AcNameCustom(8)
+
+        Label83.Text = "AB-1"
+        Label52.Text = "AB-2"
+        Label79.Text = "AB-3"
+        Label80.Text = "MAX"
+
+        Label81.Visible = False
+        Label82.Visible = False
+
+        SetCustomBoxes()
+
+        Prog_320.Stop()
+        Prog_737.Start()
+        Prog_747.Stop()
+        Custom.Stop()
+        Return TypeMode
+    End Function
+
+    ''' <summary>
+    ''' Only columns 0, 2, 3, 4 and 5 of the custom row can be edited. Each stored value must lie
+    ''' within its scroll bar's Minimum..Maximum, or the assignment throws
+    ''' ArgumentOutOfRangeException.
+    ''' </summary>
+    Sub SetCustomBoxes()
+        RadioButton5.Text = AcNameCustom(5)
+        RadioButton6.Text = AcNameCustom(6)
+        RadioButton7.Text = AcNameCustom(7)
+        RadioButton8.Text = AcNameCustom(8)
+        TextBox8.Text = AcNameCustom(TypeMode)
+        ' Stored tenths are shown as units. For example, 65 is displayed as 6.5.
+        Label14.Text = CStr(CDbl(CStr(FeetperSecond(TypeMode, 0).ToString("f2"))) / 10)
+        Label18.Text = CStr(CDbl(CStr(FeetperSecond(TypeMode, 2).ToString("f2"))) / 10)
+        Label19.Text = CStr(CDbl(CStr(FeetperSecond(TypeMode, 3).ToString("f2"))) / 10)
+        Label20.Text = CStr(CDbl(CStr(FeetperSecond(TypeMode, 4).ToString("f2"))) / 10)
+        Label21.Text = CStr(CDbl(CStr(FeetperSecond(TypeMode, 5).ToString("f2"))) / 10)
+        HScrollBar1.Value = FeetperSecond(TypeMode, 0)
+        HScrollBar2.Value = FeetperSecond(TypeMode, 2)
+        HScrollBar3.Value = FeetperSecond(TypeMode, 3)
+        HScrollBar4.Value = FeetperSecond(TypeMode, 4)
+        HScrollBar5.Value = FeetperSecond(TypeMode, 5)
+        VScrollBar1.Value = ToeBase
+        HScrollBar6.Value = PressA
+        HScrollBar7.Value = PressB
+        HScrollBar1.Enabled = True
+        HScrollBar2.Enabled = True
+        HScrollBar3.Enabled = True
+        HScrollBar4.Enabled = True
+        HScrollBar5.Enabled = True
+        TextBox8.Enabled = True
+        Button1.Enabled = True
+    End Sub
+
+
+    ''' <summary>
+    ''' Built-in types get placeholder labels and locked editors, so their table rows cannot be
+    ''' changed from the form.
+    ''' </summary>
+    Sub ResetCustomButton()
+        TextBox8.Text = AcNameCustom(TypeMode)
+        Label14.Text = CStr("  - - -")
+        Label18.Text = CStr("  - - -")
+        Label19.Text = CStr("  - - -")
+        Label20.Text = CStr("  - - -")
+        Label21.Text = CStr("  - - -")
+        VScrollBar1.Value = ToeBase
+
+        HScrollBar1.Enabled = False
+        HScrollBar2.Enabled = False
+        HScrollBar3.Enabled = False
+        HScrollBar4.Enabled = False
+        HScrollBar5.Enabled = False
+        TextBox8.Enabled = False
+        Button1.Enabled = False
+        Button1.ForeColor = Color.Black
+        Panel2.Visible = False
+    End Sub
+#End Region
+
+    Private Sub Timer1_Tick_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Log.Tick
+        ' Debug Prgm Write to a textfile
+
+        If ABActive = True Or rtoSet = True Or ManBrake = True Then
+            ' Entries are appended to Log.txt directly after Path, so Path must end with a
+            ' directory separator. Each block is a tagged local-time line followed by the left
+            ' pressure and then the right pressure, each on its own line.
+            Using sw As StreamWriter = New StreamWriter(Path & "Log.txt", True)
+                ' The distance entry is written only once, because nothing here sets
+                ' wroteRealDistance back to False.
+                If landedOk = True And wroteRealDistance = False Then
+
+                    sw.WriteLine(">>Distance" & My.Computer.Clock.LocalTime.ToString)
+                    sw.WriteLine(FeetperSecond(TypeMode, AutoBrakeSwitch))
+                    wroteRealDistance = True
+                End If
+                If landed = True Then
+                    sw.WriteLine(">>AB- " & My.Computer.Clock.LocalTime.ToString)
+                    sw.WriteLine(brakePressL)
+                    sw.WriteLine(brakePressR)
+
+                End If
+                If rtoSet = True Then
+                    sw.WriteLine(">>RTO- " & My.Computer.Clock.LocalTime.ToString)
+                    sw.WriteLine(brakePressL)
+                    sw.WriteLine(brakePressR)
+
+                End If
+                If ManBrake = True Then
+                    sw.WriteLine(">>MAN- " & My.Computer.Clock.LocalTime.ToString)
+                    sw.WriteLine(brakePressL)
+                    sw.WriteLine(brakePressR)
+                End If
+                sw.Close()
+            End Using
+        End If
+    End Sub
+
+#Region "Weight and Speed Adjust to the braking"
+    Public Function WeightFactor() As Single
+        Dim factor As Single
+
+        Return factor
+    End Function
+
+    ''' <summary>
+    ''' At or below 80 the factor is 1. Above that it grows by 1/500 per unit of speed. For example,
+    ''' groundSpeed 130 gives 1 + 50/500 = 1.1.
+    ''' </summary>
+    Function Speedcorrection() As Single
+        If groundSpeed < 81 Then
+            Speedcorrection = 1
+
+        Else
+            Speedcorrection = CSng(1 + ((groundSpeed - 80) / 500))
+            Return Speedcorrection
+        End If
+    End Function
+
+#End Region
+
+    Private Sub Blink_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Blink.Tick
+        ' Blink the button
+        blinker = Not blinker
+    End Sub
+
+    ''' <summary>
+    ''' CheckBox3 only has an effect when CheckBox4 selects digital brakes. The PressA and PressB
+    ''' bars are enabled only in the combination that reaches the fixed-pressure branch.
+    ''' </summary>
+    Private Sub CheckBox3_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox3.CheckedChanged, CheckBox4.CheckedChanged
+        CheckBox3.Enabled = CheckBox4.Checked
+        FsPedals.Enabled = Not CheckBox4.Checked
+        VScrollBar1.Enabled = CheckBox4.Checked
+        Label16.Visible = (Not CheckBox3.Checked) And CheckBox4.Checked
+        Label17.Visible = (Not CheckBox3.Checked) And CheckBox4.Checked
+        Label22.Visible = CheckBox4.Checked
+        HScrollBar6.Enabled = (Not CheckBox3.Checked) And CheckBox4.Checked
+        HScrollBar7.Enabled = (Not CheckBox3.Checked) And CheckBox4.Checked
+
+    End Sub
+
+    Private Sub HScrollBar6_Scroll(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ScrollEventArgs) Handles HScrollBar6.Scroll
+            Label16.Text = HScrollBar6.Value.ToString
+            PressA = HScrollBar6.Value
+    End Sub
+
+    Private Sub HScrollBar7_Scroll(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ScrollEventArgs) Handles HScrollBar7.Scroll
+        Label17.Text = HScrollBar7.Value.ToString
+        PressB = HScrollBar7.Value
+    End Sub
+
+
+    ''' <summary>
+    ''' This also fires when ResetCustomButton or SetCustomBoxes assign the text. In that case the
+    ''' same name is written back into the same slot, including the slots for the built-in types
+    ''' 1..4.
+    ''' </summary>
+    Private Sub TextBox8_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox8.TextChanged
+        AcNameCustom(TypeMode) = TextBox8.Text
+
+        If RadioButton5.Checked Then
+            RadioButton5.Text = TextBox8.Text
+        End If
+
+        If RadioButton6.Checked Then
+            RadioButton6.Text = TextBox8.Text
+        End If
+
+        If RadioButton7.Checked Then
+            RadioButton7.Text = TextBox8.Text
+        End If
+
+        If RadioButton8.Checked Then
+            RadioButton8.Text = TextBox8.Text
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The value is stored in tenths and shown with two decimals. For example, 65 is shown as 6.50.
+    ''' </summary>
+    Private Sub HScrollBar1_Scroll(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ScrollEventArgs) Handles HScrollBar1.Scroll
+        Label14.Text = (HScrollBar1.Value / 10).ToString("f2")
+        FeetperSecond(TypeMode, 0) = HScrollBar1.Value
+    End Sub
+
+    Private Sub HScrollBar2_Scroll(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ScrollEventArgs) Handles HScrollBar2.Scroll
+        Label18.Text = (HScrollBar2.Value / 10).ToString("f2")
+        FeetperSecond(TypeMode, 2) = HScrollBar2.Value
+    End Sub
+
+    Private Sub HScrollBar3_Scroll(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ScrollEventArgs) Handles HScrollBar3.Scroll
+        Label19.Text = (HScrollBar3.Value / 10).ToString("f2")
+        FeetperSecond(TypeMode, 3) = HScrollBar3.Value
+    End Sub
+
+    Private Sub HScrollBar4_Scroll(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ScrollEventArgs) Handles HScrollBar4.Scroll
+        Label20.Text = (HScrollBar4.Value / 10).ToString("f2")
+        FeetperSecond(TypeMode, 4) = HScrollBar4.Value
+    End Sub
+
+    Private Sub HScrollBar5_Scroll(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ScrollEventArgs) Handles HScrollBar5.Scroll
+        Label21.Text = (HScrollBar5.Value / 10).ToString("f2")
+        FeetperSecond(TypeMode, 5) = HScrollBar5.Value
+    End Sub
+#Region "Startup AB Settings"
+    Sub Settings()
+
+        Location = New Point(100, 100)
+        If CheckBox8.Checked = True Then
+            Narrow_Bar.Start()
+        End If
+
+        ' This matches the panel choice made in Set320, so the correct panel shows before any
+        ' radio button is clicked.
+        Panel1.Visible = Not RadioButton4.Checked
+        Panel3.Visible = RadioButton4.Checked
+
+        Label22.Text = (ToeBase / 10).ToString("f2")
+        Label16.Text = PressA.ToString
+        Label17.Text = PressB.ToString
+
+        HScrollBar6.Value = PressA
+        HScrollBar7.Value = PressB
+        ' RadioButton3 and RadioButton4 are disabled only when CheckBox13 is checked and CheckBox6
+        ' is not.
+        RadioButton3.Enabled = Not (Not CheckBox6.Checked And CheckBox13.Checked)
+        RadioButton4.Enabled = Not (Not CheckBox6.Checked And CheckBox13.Checked)
+        RadioButton5.Text = AcNameCustom(5)
+        RadioButton6.Text = AcNameCustom(6)
+        RadioButton7.Text = AcNameCustom(7)
+        RadioButton8.Text = AcNameCustom(8)
+
+        ' This repeats the CheckBox3/CheckBox4 handler, because CheckedChanged does not fire at
+        ' startup when the boxes are loaded already set.
+        CheckBox3.Enabled = CheckBox4.Checked
+
+        VScrollBar1.Enabled = CheckBox4.Checked
+        Label16.Visible = (Not CheckBox3.Checked) And CheckBox4.Checked
+        Label17.Visible = (Not CheckBox3.Checked) And CheckBox4.Checked
+        Label22.Visible = CheckBox4.Checked
+        HScrollBar6.Enabled = (Not CheckBox3.Checked) And CheckBox4.Checked
+        HScrollBar7.Enabled = (Not CheckBox3.Checked) And CheckBox4.Checked
+
+    End Sub
+#End Region
+End Class
