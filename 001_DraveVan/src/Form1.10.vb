@@ -18,7 +18,6 @@ Partial Friend Class Form1
         ' Declaration of variables for use with the AFDX
 
 
-    Friend WithEvents Custom As System.Windows.Forms.Timer
 
 
 #Region "AB settings at start"
@@ -808,6 +807,74 @@ Partial Friend Class Form1
         HScrollBar6.Enabled = (Not CheckBox3.Checked) And CheckBox4.Checked
         HScrollBar7.Enabled = (Not CheckBox3.Checked) And CheckBox4.Checked
 
+    End Sub
+
+    ''' <summary>
+    ''' Fills the tables that every aircraft program reads. Rows are the types (0 and 1 the 737, 2
+    ''' the 777, 3 the 747, 4 the A320, 5 to 8 the custom types), columns the switch positions.
+    ''' Decelerations are in tenths of ft/s2; sloped(n) is the runway factor, 10 being neutral.
+    ''' </summary>
+    Sub AbValues()
+        Dim boeingPos() As String = {"RTO", "OFF", "AB-1", "AB-2", "AB-3", "MAX"}
+        Dim b747Pos() As String = {"RTO", "OFF", "DIS", "AB-1", "AB-2", "AB-3", "AB-4", "MAX"}
+        Dim a320Pos() As String = {"OFF", "LO", "MED", "MAX"}
+        Dim fps737() As Byte = {140, 0, 40, 50, 72, 140}
+        Dim fps777() As Byte = {140, 0, 40, 60, 75, 110}
+        Dim fps747() As Byte = {140, 0, 0, 40, 50, 60, 75, 110}
+        Dim fps320() As Byte = {0, 56, 98, 140}
+        Dim boeingPress() As Short = {150, 60, 40, 60, 80, 150}
+        Dim b747Press() As Short = {150, 60, 0, 40, 55, 70, 85, 150}
+        Dim a320Press() As Short = {60, 40, 70, 150}
+
+        Dim fsNames() As String = {"???", "FS-98", "FS-2000", "CFS-2", "CFS-1", "FLY", "FS-2002", "FS-2004", "FS-X", "ESP"}
+        fsNames.CopyTo(Version, 0)
+        Dim acNames() As String = {"Boeing 737", "Boeing 737", "Boeing 777", "Boeing 747", "Airbus A320", "Custom 1", "Custom 2", "Custom 3", "Custom 4"}
+        acNames.CopyTo(AcNameCustom, 0)
+
+        For t As Byte = 0 To 8
+            Dim pos() As String = boeingPos
+            Dim fps() As Byte = fps737
+            Dim press() As Short = boeingPress
+            Select Case t
+                Case 2
+                    fps = fps777
+                Case 3
+                    pos = b747Pos : fps = fps747 : press = b747Press
+                Case 4
+                    pos = a320Pos : fps = fps320 : press = a320Press
+            End Select
+            For p As Byte = 0 To pos.Length - 1
+                SwitchPos(t, p) = pos(p)
+                FeetperSecond(t, p) = fps(p)
+                BasePress(t, p) = press(p)
+            Next
+        Next
+        RtoSpeed(0) = 90 : RtoSpeed(1) = 90 : RtoSpeed(2) = 85 : RtoSpeed(3) = 85 : RtoSpeed(4) = 72
+        For t As Byte = 5 To 8
+            RtoSpeed(t) = 80
+        Next
+
+        For p As Byte = 0 To 7
+            MaxPress(p) = 50
+            MinPress(p) = -30
+        Next
+
+        sloped(0) = 1
+        For n As Byte = 1 To 21
+            sloped(n) = 1 + (n - 10) * 0.02
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Sizes of the compact view: the switch panel shown (Panel3 for the A320, else Panel1) plus 2,
+    ''' and that plus the frame of the tool window for the movable view.
+    ''' </summary>
+    Sub PanelSize()
+        Dim shown As Panel = If(RadioButton4.Checked, Panel3, Panel1)
+        sizeXS = shown.Width + 2
+        sizeYS = shown.Height + 2
+        sizeXB = sizeXS + Size.Width - ClientSize.Width
+        sizeYB = sizeYS + Size.Height - ClientSize.Height
     End Sub
 #End Region
 End Class

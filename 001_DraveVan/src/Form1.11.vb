@@ -11,7 +11,6 @@ Partial Friend Class Form1
 
 #Region " Controls "
 
-    Friend WithEvents Custom As System.Windows.Forms.Timer
 
 #End Region
 

@@ -13,7 +13,6 @@ Partial Class Form1
 #Region "Windows Form Designer generated code "
     'FORM VARIABLES
 
-    Friend WithEvents Custom As System.Windows.Forms.Timer
 #End Region
 
 End Class

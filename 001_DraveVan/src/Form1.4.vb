@@ -3,7 +3,6 @@ Imports System.IO
 Partial Friend Class Form1
     Inherits Form
 
-    Friend WithEvents Custom As Timer
 
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'Start Screen and Background Design

@@ -17,7 +17,6 @@ Partial Friend Class Form1
     ' ==================================================================================
 
     ' ==================================================================================
-    Private Declare Function CheckKey Lib "AutoBrake.dll" Alias "CheckKey" (ByVal Text As String, ByVal RegKey As String) As Boolean
 
     Public Sub CheckDllFailed()
         Dim objservice = GetObject("WinMgmts:Win32_LogicalDisk='c:'")

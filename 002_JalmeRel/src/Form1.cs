@@ -65,6 +65,7 @@ namespace JalmeRel {
         internal System.Windows.Forms.Timer Wait;
         internal System.Windows.Forms.Timer FileChecker;
         private System.ComponentModel.IContainer components = null;
+        private string progName = "ICAO Position";
 
 
         private void Form1_Load(object sender, EventArgs e) {
@@ -266,7 +267,7 @@ namespace JalmeRel {
             if (icaoText != "NC") {
                 // icaoCount walks the ICAO table one entry per tick from 1 to icaoMax, and no
                 // factor is applied while stepping.
-                if (icao[icaoCount] == icaoText) {
+                if (icao[icaoCount] != icaoText) {
                     icaoCount++;
                     if (icaoCount > icaoMax) icaoCount = 1;
                     factor = 0;
@@ -516,6 +517,37 @@ namespace JalmeRel {
 
             WindowState = FormWindowState.Minimized;
             FSUIPC.Start();
+        }
+
+        private void airportDataFS9() {
+            airportData("AirportsFS9.txt");
+        }
+
+        private void airportDataFSX() {
+            airportData("AirportsFSX.txt");
+        }
+
+        /// <summary>
+        /// Loads Config\[file]: lines ICAO,latitude,longitude in decimal degrees, south and west
+        /// negative. Each airport goes into the row of its whole latitude degree (south + 200), in
+        /// the row's next slot from 1; slot 1399 stays empty as the zero end-marker of Prog_Tick.
+        /// </summary>
+        private void airportData(string file) {
+            Array.Clear(airport, 0, airport.Length);
+            Array.Clear(north, 0, north.Length);
+            Array.Clear(west, 0, west.Length);
+            foreach (string line in File.ReadAllLines(path + "Config\\" + file)) {
+                string[] field = line.Split(',');
+                if (field.Length < 3) continue;
+                double latitude = double.Parse(field[1], System.Globalization.CultureInfo.InvariantCulture);
+                int row = (int)Math.Abs(latitude) + (latitude < 0 ? 200 : 0);
+                int slot = 1;
+                while (slot < 1399 && airport[row, slot] != null) slot++;
+                if (slot == 1399) continue;
+                airport[row, slot] = field[0];
+                north[row, slot] = latitude;
+                west[row, slot] = double.Parse(field[2], System.Globalization.CultureInfo.InvariantCulture);
+            }
         }
 
     }
