@@ -768,6 +768,38 @@ Partial Friend Class Form1
         Label21.Text = (HScrollBar5.Value / 10).ToString("f2")
         FeetperSecond(TypeMode, 5) = HScrollBar5.Value
     End Sub
+#Region "Brake distance calculator"
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        Panel2.Visible = Not Panel2.Visible
+        Panel2.BringToFront()
+        If Panel2.Visible Then CalcTimer.Start()
+    End Sub
+
+    Private Sub CalcTimer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CalcTimer.Tick
+        Panel2.Visible = False
+        CalcTimer.Stop()
+    End Sub
+
+    ''' <summary>
+    ''' Stopping distance d = v^2 / (2a) with v the landing speed in ft/s (1 kt = 1.68781 ft/s), in
+    ''' feet with RadioButton9, else in metres. The speed follows the rule of ErrorMsg5.
+    ''' </summary>
+    Private Sub TextBox1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox1.TextChanged, TextBox2.TextChanged, RadioButton9.CheckedChanged
+        Dim landingSpeed As Integer
+        Dim deceleration As Double
+        CalcTimer.Stop()
+        CalcTimer.Start()
+        If Not Integer.TryParse(TextBox1.Text, landingSpeed) OrElse landingSpeed <= 20 OrElse landingSpeed >= 260 OrElse _
+            Not Double.TryParse(TextBox2.Text, deceleration) OrElse deceleration <= 0 Then
+            Label43.Text = "  - - -"
+            Exit Sub
+        End If
+        Dim distance As Double = (landingSpeed * 1.68781) ^ 2 / (2 * deceleration)
+        If Not RadioButton9.Checked Then distance = distance * 0.3048
+        Label43.Text = CInt(distance).ToString
+    End Sub
+#End Region
+
 #Region "Startup AB Settings"
     Sub Settings()
 

@@ -279,6 +279,38 @@ Partial Friend Class Form1
 
     End Sub
 
+    Private Sub FSUIPC_Setup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
+    Handles FSUIPC_Setup.Click
+        TabControl1.SelectedIndex = 0
+        TabControl1.Visible = True
+        TabControl1.BringToFront()
+        Config_FSUIPC.Start()
+    End Sub
+
+    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
+    Handles Button2.Click
+        TabControl1.Visible = False
+        Config_FSUIPC.Stop()
+    End Sub
+
+    ''' <summary>
+    ''' Shows live what the setup assigns: the pedal axes (or the brake key bits, full or empty) and
+    ''' the autobrake switch position.
+    ''' </summary>
+    Private Sub Config_FSUIPC_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) _
+    Handles Config_FSUIPC.Tick
+        If brakeAxisUsage Then
+            ProgressBar7.Value = Math.Min(Math.Max(CInt(leftPedalValue), 0), 205)
+            ProgressBar8.Value = Math.Min(Math.Max(CInt(rightPedalValue), 0), 205)
+        Else
+            ProgressBar7.Value = If(Brake1In, 205, 0)
+            ProgressBar8.Value = If(Brake2In, 205, 0)
+        End If
+        Label55.Text = ProgressBar7.Value.ToString
+        Label56.Text = ProgressBar8.Value.ToString
+        Label62.Text = SwitchPos(TypeMode, AutoBrakeSwitch)
+    End Sub
+
 #End Region
 
 #Region " English - Deutsch CheckBox "
@@ -289,7 +321,7 @@ Partial Friend Class Form1
     ''' checked.
     ''' </summary>
     Private Sub CheckBox1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) _
-    Handles CheckBox1.CheckedChanged
+    Handles CheckBox1.CheckedChanged, CheckBox9.CheckedChanged
 
         If CheckBox1.Checked = True Then
             ToolTip1.Active = False
@@ -458,7 +490,7 @@ Partial Friend Class Form1
     ''' handler returns, so the "closing" label paints before the process ends.
     ''' </summary>
     Private Sub Button29_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
-    Handles Button29.Click
+    Handles Button29.Click, SmallClose.Click
         ReCon = True
         CloseProg.Start()
         Button4.Enabled = False
@@ -499,6 +531,47 @@ Partial Friend Class Form1
         ' once, with no FormClosing events and no further ticks.
         CloseApp()
         End
+    End Sub
+
+    Private Sub SmallShow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
+    Handles SmallShow.Click
+        Visible = True
+        WindowState = FormWindowState.Normal
+        Activate()
+    End Sub
+
+    ''' <summary>
+    ''' The Logger box (shown only with a LOGGER line in the ini) switches the brake trace in
+    ''' Log.txt; the tray menu's Trace toggles it and carries its check mark.
+    ''' </summary>
+    Private Sub CheckBox12_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) _
+    Handles CheckBox12.CheckedChanged
+        Log.Enabled = CheckBox12.Checked
+        SmallTrace.Checked = CheckBox12.Checked
+    End Sub
+
+    Private Sub SmallTrace_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
+    Handles SmallTrace.Click
+        CheckBox12.Checked = Not CheckBox12.Checked
+    End Sub
+
+    ''' <summary>
+    ''' The A320 panel's compact-view box drives CheckBox8, which the lamps read.
+    ''' </summary>
+    Private Sub CheckBox2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) _
+    Handles CheckBox2.CheckedChanged
+        CheckBox8.Checked = CheckBox2.Checked
+        If CheckBox2.Checked Then Narrow_Bar.Start()
+    End Sub
+
+    ''' <summary>
+    ''' Moves the compact view to its saved position once; from then on Ctrl+Alt moves are stored.
+    ''' </summary>
+    Private Sub Narrow_Bar_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) _
+    Handles Narrow_Bar.Tick
+        Location = New Point(xPos, yPos)
+        firstStart = False
+        Narrow_Bar.Stop()
     End Sub
 
 #End Region

@@ -1,0 +1,79 @@
+Imports System.Reflection
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Feeds the simulator's stand-in file (FSUIPC_SIM) and reaches the form's private members, so
+''' that tests run the program's own handlers behind the licence check.
+''' </summary>
+Module Sim
+    Public ReadOnly Folder As String = Path.GetDirectoryName(GetType(DraveVan.Form1).Assembly.Location)
+    Public ReadOnly SimFile As String = Path.Combine(Path.GetTempPath(), "autobrake-test.sim")
+    Public ReadOnly IniFile As String = Path.Combine(Folder, "Config", "SELLAVEX AutoBrake.ini")
+    Public ReadOnly LogFile As String = Path.Combine(Folder, "Log.txt")
+
+    ''' <summary>The form as FileCreator leaves it after the licence check, connected to a fresh FSX.</summary>
+    Function NewForm() As DraveVan.Form1
+        File.WriteAllBytes(SimFile, New Byte(65535) {})
+        Environment.SetEnvironmentVariable("FSUIPC_SIM", SimFile)
+        Poke(&H3308, 8)
+        Poke(&H330C, 4)
+        If File.Exists(IniFile) Then File.Delete(IniFile)
+        Dim form As New DraveVan.Form1()
+        form.AbValues()
+        form.Set_ini_Writer()
+        form.Set_ini_Reader()
+        Run(form, "OpenFSUIPC")
+        Return form
+    End Function
+
+    Sub Poke(ByVal address As Integer, ByVal value As Long, Optional ByVal size As Integer = 1)
+        Using sim As New FileStream(SimFile, FileMode.Open)
+            sim.Seek(address, SeekOrigin.Begin)
+            sim.Write(BitConverter.GetBytes(value), 0, size)
+        End Using
+    End Sub
+
+    Function Peek(ByVal address As Integer) As Byte
+        Return File.ReadAllBytes(SimFile)(address)
+    End Function
+
+    ''' <summary>Calls a private Sub; handlers get (Nothing, EventArgs.Empty).</summary>
+    Sub Run(ByVal form As Object, ByVal name As String)
+        Dim method = form.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public)
+        method.Invoke(form, If(method.GetParameters().Length = 0, Nothing, New Object() {Nothing, EventArgs.Empty}))
+    End Sub
+
+    ''' <summary>Runs an action and closes every modal box it opens; returns what the boxes said.</summary>
+    Function Dismissing(ByVal action As Action) As String
+        Dim said As New Text.StringBuilder()
+        Using closer As New Timer() With {.Interval = 300}
+            AddHandler closer.Tick, Sub()
+                                        For Each box In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Modal).ToList()
+                                            said.AppendLine(box.Text & ": " & String.Join(" ", AllTexts(box)))
+                                            box.Close()
+                                        Next
+                                    End Sub
+            closer.Start()
+            Try
+                action()
+            Finally
+                closer.Stop()
+            End Try
+        End Using
+        Return said.ToString()
+    End Function
+
+    Private Function AllTexts(ByVal control As Control) As IEnumerable(Of String)
+        Return control.Controls.Cast(Of Control)().SelectMany(Function(c) {c.Text}.Concat(AllTexts(c)))
+    End Function
+
+    Function Field(ByVal form As Object, ByVal name As String) As Object
+        Return form.GetType().GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(form)
+    End Function
+
+    Sub SetField(ByVal form As Object, ByVal name As String, ByVal value As Object)
+        Dim info = form.GetType().GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic)
+        info.SetValue(form, Convert.ChangeType(value, info.FieldType))
+    End Sub
+End Module
