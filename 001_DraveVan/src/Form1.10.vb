@@ -35,7 +35,7 @@ Partial Friend Class Form1
             ' The target is taken from the FeetperSecond table in tenths and then reduced by 6 %
             ' for each step of Rain plus RainType. For example, 60 with Rain+RainType = 2 gives
             ' 6.0 - 6.0*0.12 = 5.28, which is then scaled by the runway factor.
-            Distance = (FeetperSecond(TypeMode, AutoBrakeSwitch) / 10) - (FeetperSecond(TypeMode, AutoBrakeSwitch) / 10 * ((Rain + RainType) * 0.06))
+            Distance = (FeetperSecond(TypeMode, AutobrakePosition) / 10) - (FeetperSecond(TypeMode, AutobrakePosition) / 10 * ((Rain + RainType) * 0.06))
             Distance = Distance * sloped(icaoCondition)
             ' Each call moves brakecorrect one step toward the target, so how fast pressure
             ' responds depends on how often this function is called. The step is upward while

@@ -27,6 +27,13 @@ Module Sim
         Return form
     End Function
 
+    ''' <summary>Shows the form as the program does (Form1_Load runs) and stops the ICAO Position it starts.</summary>
+    Sub Show(ByVal form As DraveVan.Form1)
+        form.Show()
+        Dim icao As Process = Field(form, "myProcess")
+        If Not icao.HasExited Then icao.Kill()
+    End Sub
+
     Sub Poke(ByVal address As Integer, ByVal value As Long, Optional ByVal size As Integer = 1)
         Using sim As New FileStream(SimFile, FileMode.Open)
             sim.Seek(address, SeekOrigin.Begin)
