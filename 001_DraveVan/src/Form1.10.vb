@@ -557,9 +557,9 @@ Partial Friend Class Form1
         SetCustomBoxes()
 
         Prog_320.Stop()
-        Prog_737.Start()
+        Prog_737.Stop()
         Prog_747.Stop()
-        Custom.Stop()
+        Custom.Start()
         Return TypeMode
     End Function
 

@@ -248,7 +248,7 @@ Partial Friend Class Form1
                             "OFF = 1" & vbNewLine & _
                             "Autobrake-1 = 2" & vbNewLine & _
                             "Autobrake-2 = 3" & vbNewLine & _
-                            "Autobrake-3 = 5" & vbNewLine & _
+                            "Autobrake-3 = 4" & vbNewLine & _
                             "Autobrake-MAX = 5" & vbNewLine & vbNewLine & _
                             "8-Positionen / Parameter 0 - 7" & vbNewLine & vbNewLine & _
                           "Airbus A320 / Parameter 1 - 3" & vbNewLine & vbNewLine & _
@@ -263,7 +263,7 @@ Partial Friend Class Form1
                              "OFF = 1" & vbNewLine & _
                              "Autobrake-1 = 2" & vbNewLine & _
                              "Autobrake-2 = 3" & vbNewLine & _
-                             "Autobrake-3 = 5" & vbNewLine & _
+                             "Autobrake-3 = 4" & vbNewLine & _
                              "Autobrake-MAX = 5" & vbNewLine & vbNewLine & _
                              "8-Position / Parameter 0 - 7" & vbNewLine & vbNewLine & _
                             "Airbus A320 / Parameter 1 - 3" & vbNewLine & vbNewLine & _
@@ -710,34 +710,40 @@ Partial Friend Class Form1
         AutoBrakeSwitch = 1
     End Sub
 
+    Private Sub Label83_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
+    Handles Label83.Click
+        If CheckBox13.Checked = True Then Exit Sub
+        AutoBrakeSwitch = 2
+    End Sub
+
     Private Sub Label52_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
     Handles Label52.Click
         If CheckBox13.Checked = True Then Exit Sub
-        AutoBrakeSwitch = 2
+        AutoBrakeSwitch = 3
     End Sub
 
     Private Sub Label79_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
         Handles Label79.Click
         If CheckBox13.Checked = True Then Exit Sub
-        AutoBrakeSwitch = 3
+        AutoBrakeSwitch = 4
     End Sub
 
     Private Sub Label80_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
         Handles Label80.Click
         If CheckBox13.Checked = True Then Exit Sub
-        AutoBrakeSwitch = 4
+        AutoBrakeSwitch = 5
     End Sub
 
     Private Sub Label81_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
         Handles Label81.Click
         If CheckBox13.Checked = True Then Exit Sub
-        AutoBrakeSwitch = 5
+        AutoBrakeSwitch = 6
     End Sub
 
     Private Sub Label82_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
     Handles Label82.Click
         If CheckBox13.Checked = True Then Exit Sub
-        AutoBrakeSwitch = 6
+        AutoBrakeSwitch = 7
     End Sub
 
 #End Region

@@ -19,6 +19,8 @@ Module Sim
         Poke(&H3308, 8)
         Poke(&H330C, 4)
         If File.Exists(IniFile) Then File.Delete(IniFile)
+        ' A fresh program: the offsets of earlier tests' forms no longer reach the simulator.
+        CType(GetType(FSUIPC.FSUIPCConnection).GetField("Offsets", BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing), IList).Clear()
         Dim form As New DraveVan.Form1()
         form.AbValues()
         form.Set_ini_Writer()
@@ -33,6 +35,46 @@ Module Sim
         Dim icao As Process = Field(form, "myProcess")
         If Not icao.HasExited Then icao.Kill()
     End Sub
+
+    ''' <summary>Polls of the simulator, each followed by a pass of the aircraft program that runs.</summary>
+    Sub Fly(ByVal form As DraveVan.Form1, Optional ByVal passes As Integer = 1)
+        For i = 1 To passes
+            Run(form, "Timer2_Tick")
+            If form.Prog_737.Enabled Then Run(form, "Prog_737_Tick")
+            If form.Prog_747.Enabled Then Run(form, "Prog_747_Tick")
+            If form.Prog_320.Enabled Then Run(form, "Prog_320_Tick")
+            If form.Custom.Enabled Then Run(form, "Custom_Tick")
+        Next
+    End Sub
+
+    Sub Aircraft(ByVal onGround As Boolean, ByVal knots As Integer, ByVal metres As Integer, Optional ByVal throttle As Integer = 0)
+        Poke(&H366, If(onGround, 1, 0), 2)
+        Poke(&H2B4, CLng(knots * 33714.623), 4)
+        Poke(&H31E4, metres * 65536L, 4)
+        Poke(&H88C, throttle, 2)
+        Poke(&H924, throttle, 2)
+    End Sub
+
+    ''' <summary>Two running engines and the switch read from offset 2F80 (CheckBox13).</summary>
+    Sub Engines(ByVal form As DraveVan.Form1, ByVal switch As Integer)
+        form.CheckBox13.Checked = True
+        Poke(&H894, 1, 2)
+        Poke(&HAEC, 2, 2)
+        Fly(form, 2)
+        Poke(&H2F80, switch)
+    End Sub
+
+    ''' <summary>Airborne above 120 kt and 20 m, then on the ground at 130 kt with idle throttles.</summary>
+    Sub Land(ByVal form As DraveVan.Form1)
+        Aircraft(False, 150, 500)
+        Fly(form, 5)
+        Aircraft(True, 130, 0)
+        Fly(form, 3)
+    End Sub
+
+    Function LogText() As String
+        Return File.ReadAllText(LogFile)
+    End Function
 
     Sub Poke(ByVal address As Integer, ByVal value As Long, Optional ByVal size As Integer = 1)
         Using sim As New FileStream(SimFile, FileMode.Open)
