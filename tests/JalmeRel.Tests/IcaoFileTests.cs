@@ -19,5 +19,29 @@ namespace JalmeRel.Tests {
                 Assert.Equal("00CO", icao[5]);
             }
         }
+
+        [Fact]
+        public void ReloadReadsAGoodFile() {
+            using (var form = NewForm()) {
+                File.WriteAllLines(IcaoFile, new[] { "header", "header", "YSSY,16,14", "YSSY,34,06", "EDDF,25,09", "CLOSE" });
+                Run(form, "button2_Click_1");
+                var factors = Field<short[,]>(form, "dirFactor");
+                Assert.Equal(2, Field<short>(form, "icaoMax"));
+                Assert.Equal("EDDF", Field<string[]>(form, "icao")[2]);
+                Assert.Equal(6, factors[1, 34]);
+                Assert.Equal(9, factors[2, 25]);
+            }
+        }
+
+        [Fact]
+        public void BadLineIsReportedWithItsNumber() {
+            using (var form = NewForm()) {
+                File.WriteAllLines(IcaoFile, new[] { "header", "header", "EDDL,23,08", "EDDS 25 11", "CLOSE" });
+                string said = Dismissing(() => Run(form, "sloped_Reader"));
+                Assert.Contains("Line number: 4)", said);
+                Assert.Contains("EDDS 25 11", said);
+                Assert.Equal(8, Field<short[,]>(form, "dirFactor")[1, 23]);
+            }
+        }
     }
 }
