@@ -2,9 +2,14 @@ Public Class FormTests
 
     <Fact>
     Sub CalculatorShowsTheStoppingDistance()
-        Using form = NewForm()
+        Using form = NewForm(5)
             Show(form)
+            Assert.False(form.Panel2.Visible)
             Run(form, "Button1_Click")
+            Run(form, "Button1_Click")
+            Assert.False(form.Panel2.Visible)
+            Run(form, "Button1_Click")
+            Assert.True(form.Panel2.Visible)
             Assert.True(form.CalcTimer.Enabled)
             form.TextBox1.Text = "140"
             form.TextBox2.Text = "6"

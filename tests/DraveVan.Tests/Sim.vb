@@ -12,8 +12,8 @@ Module Sim
     Public ReadOnly IniFile As String = Path.Combine(Folder, "Config", "SELLAVEX AutoBrake.ini")
     Public ReadOnly LogFile As String = Path.Combine(Folder, "Log.txt")
 
-    ''' <summary>The form as FileCreator leaves it after the licence check, connected to a fresh FSX.</summary>
-    Function NewForm() As DraveVan.Form1
+    ''' <summary>The form as FileCreator leaves it after the licence check, connected to a fresh FSX, with the aircraft type saved before.</summary>
+    Function NewForm(Optional ByVal acType As Byte = 1) As DraveVan.Form1
         File.WriteAllBytes(SimFile, New Byte(65535) {})
         Environment.SetEnvironmentVariable("FSUIPC_SIM", SimFile)
         Poke(&H3308, 8)
@@ -23,6 +23,7 @@ Module Sim
         CType(GetType(FSUIPC.FSUIPCConnection).GetField("Offsets", BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing), IList).Clear()
         Dim form As New DraveVan.Form1()
         form.AbValues()
+        SetField(form, "TypeMode", acType)
         form.Set_ini_Writer()
         form.Set_ini_Reader()
         Run(form, "OpenFSUIPC")
