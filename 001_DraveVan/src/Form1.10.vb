@@ -48,7 +48,7 @@ Partial Friend Class Form1
                     brakecorrect += 1
                 End If
             Else
-                If brakecorrect < MinPress(AutobrakePosition + 4) Then
+                If brakecorrect <= MinPress(AutobrakePosition + 4) Then
                     brakecorrect = MinPress(AutobrakePosition + 4)
                 Else
                     brakecorrect -= 1
@@ -160,7 +160,7 @@ Partial Friend Class Form1
                 ' When AccCorrected equals the target exactly, neither step runs and brakecorrect
                 ' stays unchanged.
                 If AccCorrected > ((ToeBase / 10) + ((groundSpeed * 0.03))) Then
-                    If brakecorrect < -30 Then
+                    If brakecorrect <= -30 Then
                         brakecorrect = -30
                     Else
                         brakecorrect -= 1
@@ -282,7 +282,7 @@ Partial Friend Class Form1
                 End If
 
                 If AccCorrected > ((ToeBase / 10) + ((groundSpeed * 0.03))) Then
-                    If brakecorrect < -30 Then
+                    If brakecorrect <= -30 Then
                         brakecorrect = -30
                     Else
                         brakecorrect -= 1

@@ -223,7 +223,7 @@ Partial Friend Class Form1
     Handles Button25.Click
 
         If CheckBox1.Checked = True Then
-            Label75.Text = "Step 4" & vbNewLine & _
+            Label75.Text = "Step 3" & vbNewLine & _
                             "Unbedingt mit 'Confirm' bestätigen, da die Definition sonst NICHT übernommen wird !"
         Else
             Label75.Text = "Step 3" & vbNewLine & _
@@ -394,6 +394,7 @@ Partial Friend Class Form1
         CheckBox6.Text = "Offset $6DB1 use"
         CheckBox11.Text = "Switch to DISARM"
         CheckBox9.Text = "NO Tool Tips"
+        CheckBox10.Text = "NO Background"
         Button1.Text = "Calculator"
 
         Label11.Text = "Brake Accu - Press"

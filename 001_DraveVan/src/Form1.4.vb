@@ -303,7 +303,7 @@ Partial Friend Class Form1
                             AbValues()
                             reader.Close()
                             Set_ini_Writer()
-                            Exit For
+                            Exit Try
                         End If
                     Next z
                 Next j
@@ -313,11 +313,11 @@ Partial Friend Class Form1
                 reader.ReadLine()
                 brakeAxisUsage = reader.ReadLine.ToUpper.Contains("YES")
                 FsPedals.Checked = brakeAxisUsage
-                'Skipping 4 lines in our file so we can read our further line in the file to the right place
-                reader.ReadLine()
-                reader.ReadLine()
-                reader.ReadLine()
-                reader.ReadLine()
+                'Reading the 4 axis calibration lines in the writer's order
+                leftPedalNull = Val(reader.ReadLine.ToString.Remove(0, 14))
+                rightPedalNull = Val(reader.ReadLine.ToString.Remove(0, 14))
+                leftPedalHigh = Val(reader.ReadLine.ToString.Remove(0, 14))
+                rightPedalHigh = Val(reader.ReadLine.ToString.Remove(0, 14))
                 Try
                     ' The writer never writes a "LOGGER" line, so CheckBox12 only appears when
                     ' such a line was added by hand. At end of file ReadLine gives Nothing, and

@@ -434,9 +434,9 @@ EndReset:
             If AccDiff < -60 Then AccDiff = -60
             If AccDiff > 60 Then AccDiff = 60
         ElseIf ManBrake Then
-            ' In this branch only the rain term is multiplied by 10. Example: AccCorrected 5,
-            ' ToeBase 40, table value 50 and rain sum 2 give 5 - 4 - 6 = -5.
-            AccDiff = AccCorrected - (ToeBase / 10) - ((FeetperSecond(TypeMode, 1) / 10) * ((Rain + RainType) * 0.06D)) * 10
+            ' The target is ToeBase/10 less the rain term, scaled by 10 as above. Example:
+            ' AccCorrected 5, ToeBase 40, table value 50 and rain sum 2 give (5 - 3.4) * 10 = 16.
+            AccDiff = (AccCorrected - ((ToeBase / 10) - ((FeetperSecond(TypeMode, 1) / 10) * ((Rain + RainType) * 0.06D)))) * 10
             If AccDiff < -60 Then AccDiff = -60
             If AccDiff > 60 Then AccDiff = 60
         Else : AccDiff = 0

@@ -524,7 +524,7 @@ Partial Friend Class Form1
             If AccDiff < -60 Then AccDiff = -60
             If AccDiff > 60 Then AccDiff = 60
         ElseIf ManBrake = True Then
-            AccDiff = AccCorrected - ToeBase / 10 - ((FeetperSecond(TypeMode, 1) / 10) * ((Rain + RainType) * 0.06)) * 10
+            AccDiff = (AccCorrected - (ToeBase / 10 - ((FeetperSecond(TypeMode, 1) / 10) * ((Rain + RainType) * 0.06)))) * 10
             If AccDiff < -60 Then AccDiff = -60
             If AccDiff > 60 Then AccDiff = 60
         Else

@@ -390,9 +390,7 @@ Partial Friend Class Form1
             If AccDiff < -60.0 Then AccDiff = -60.0
             If AccDiff > 60.0 Then AccDiff = 60.0
         ElseIf ManBrake Then
-            ' Here the multiplication by 10 binds only to the rain term, so this difference is not
-            ' scaled the way the autobrake branch above is.
-            AccDiff = AccCorrected - (ToeBase / 10) - ((FeetperSecond(TypeMode, 1) / 10) * ((Rain + RainType) * 0.06)) * 10
+            AccDiff = (AccCorrected - ((ToeBase / 10) - ((FeetperSecond(TypeMode, 1) / 10) * ((Rain + RainType) * 0.06)))) * 10
             If AccDiff < -60.0 Then AccDiff = -60.0
             If AccDiff > 60.0 Then AccDiff = 60.0
         Else

@@ -530,7 +530,7 @@ Partial Class Form1
 
         ElseIf ManBrake = True Then
 
-            AccDiff = CType((AccCorrected - (ToeBase / 10) - ((FeetperSecond((CType(TypeMode, Byte)), 1)) / 10 * (CType((Rain + RainType), Byte) * 0.06)) * 10), Single)
+            AccDiff = CType(((AccCorrected - ((ToeBase / 10) - ((FeetperSecond((CType(TypeMode, Byte)), 1)) / 10 * (CType((Rain + RainType), Byte) * 0.06)))) * 10), Single)
             If AccDiff < -60 Then AccDiff = -60
             If AccDiff > 60 Then AccDiff = 60
 
@@ -1016,7 +1016,7 @@ Partial Class Form1
                     brakecorrect += 1
                 End If
             Else
-                If brakecorrect < MinPress(CType(AutoBrakeSwitch, Byte)) Then
+                If brakecorrect <= MinPress(CType(AutoBrakeSwitch, Byte)) Then
                     brakecorrect = MinPress(CType(AutoBrakeSwitch, Byte))
                 Else
                     brakecorrect -= 1

@@ -342,10 +342,14 @@ namespace JalmeRel {
             aError = 2;
             string check = "??";
             string lastLine = "??";
+            TextReader read = null;
+            // A reload starts from empty tables, so no slot keeps an entry of the file before.
+            Array.Clear(icao, 0, icao.Length);
+            Array.Clear(dirFactor, 0, dirFactor.Length);
 
             try {
 
-                TextReader read = new StreamReader(path + "Config\\" + "ICAO.txt");
+                read = new StreamReader(path + "Config\\" + "ICAO.txt");
                 read.ReadLine();
                 read.ReadLine();
                 do {
@@ -411,6 +415,7 @@ namespace JalmeRel {
                 // the neutral value.
                 icao[a] = "XXXX";
                 dirFactor[a,10] = 10;
+                read?.Close();
                 MessageBox.Show("Fatal Read Error in ICAO.txt file! \nThe last line has to be CLOSE\n\nCheck first the following line (Line number: " + aError + ")\n --> " + lastLine, "File Info", MessageBoxButtons.OK, MessageBoxIcon.Error);
             }
         }

@@ -151,6 +151,20 @@ Public Class BrakingTests
     End Sub
 
     <Fact>
+    Sub ManualBrakingShowsTheDeviationTimesTenInEveryProgram()
+        For Each acType As Byte In {1, 3, 4, 5}
+            Using form = NewForm(acType)
+                Aircraft(True, 100, 0)
+                Poke(&H3416, 10000, 2)
+                Fly(form, 3)
+                Assert.True(Field(form, "ManBrake"))
+                ' No deceleration against ToeBase 40 and no rain: (0 - 4.0) * 10.
+                Assert.Equal(40, form.ProgressBar3.Value)
+            End Using
+        Next
+    End Sub
+
+    <Fact>
     Sub KeysGiveFixedPressuresScaledByTheRunwayFactor()
         Using form = NewForm()
             form.FsPedals.Checked = False

@@ -11,8 +11,11 @@ Public Class StartTests
             ini(0) = "A/C Type     =6"
             ini(28) = "Wet Jet"
             ini(30) = "55"
+            ini(53) = "AxisA-Max    =16383"
             File.WriteAllLines(IniFile, ini)
             form.Set_ini_Reader()
+            form.Set_ini_Writer()
+            Assert.Equal("AxisA-Max    =16383", File.ReadAllLines(IniFile)(53))
             Assert.True(form.RadioButton6.Checked)
             Assert.Equal("Wet Jet", form.RadioButton6.Text)
             Assert.Equal(55, form.HScrollBar2.Value)

@@ -22,7 +22,9 @@ namespace JalmeRel.Tests {
 
         [Fact]
         public void ReloadReadsAGoodFile() {
+            if (File.Exists(IcaoFile)) File.Delete(IcaoFile);
             using (var form = NewForm()) {
+                Run(form, "sloped_Reader");
                 File.WriteAllLines(IcaoFile, new[] { "header", "header", "YSSY,16,14", "YSSY,34,06", "EDDF,25,09", "CLOSE" });
                 Run(form, "button2_Click_1");
                 var factors = Field<short[,]>(form, "dirFactor");
@@ -30,6 +32,9 @@ namespace JalmeRel.Tests {
                 Assert.Equal("EDDF", Field<string[]>(form, "icao")[2]);
                 Assert.Equal(6, factors[1, 34]);
                 Assert.Equal(9, factors[2, 25]);
+                // Slot 2 held EDDL, runway 26 factor 8, and slot 5 00CO before the reload.
+                Assert.Equal(0, factors[2, 26]);
+                Assert.Null(Field<string[]>(form, "icao")[5]);
             }
         }
 
