@@ -1,6 +1,6 @@
 Imports System.Diagnostics
 Imports System.Threading
-Imports FSUIPC
+Imports FSUIPC ' Access to FSUIPC
 Imports System.Math
 Imports Microsoft.Win32
 Imports Microsoft.VisualBasic.FileIO
@@ -10,10 +10,19 @@ Imports System.IO.IsolatedStorage
 Imports System.Security.Cryptography
 Imports System.Management
 Imports System.Security.Permissions
+Imports System
+Imports System.IO.Ports
+Imports Microsoft.VisualBasic.Devices
+Imports System.Windows.Forms
 
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Friend Class Form1
     Inherits System.Windows.Forms.Form
+
+#Region "Windows Form Designer generated code "
+    'FORM VARIABLES
+
+#End Region
 
     'Wird vom Windows Form-Designer benötigt.
     Private components As System.ComponentModel.IContainer
