@@ -28,20 +28,20 @@ Partial Friend Class Form1
     ''' rather than the return value.
     ''' </summary>
     Public Function BrakepressureAB() As Byte
-        Dim Distance As Single
+        Dim targetDeceleration As Single
         'Calculation of the final brakepressure
         If ABActive = True And abDisarm = False Then
             Braking = True
             ' The target is taken from the FeetperSecond table in tenths and then reduced by 6 %
             ' for each step of Rain plus RainType. For example, 60 with Rain+RainType = 2 gives
             ' 6.0 - 6.0*0.12 = 5.28, which is then scaled by the runway factor.
-            Distance = (FeetperSecond(TypeMode, AutobrakePosition) / 10) - (FeetperSecond(TypeMode, AutobrakePosition) / 10 * ((Rain + RainType) * 0.06))
-            Distance = Distance * sloped(icaoCondition)
+            targetDeceleration = (FeetperSecond(TypeMode, AutobrakePosition) / 10) - (FeetperSecond(TypeMode, AutobrakePosition) / 10 * ((Rain + RainType) * 0.06))
+            targetDeceleration = targetDeceleration * sloped(icaoCondition)
             ' Each call moves brakecorrect one step toward the target, so how fast pressure
             ' responds depends on how often this function is called. The step is upward while
             ' AccCorrected is below the target and downward otherwise, bounded by MaxPress and
             ' MinPress for the current position.
-            If AccCorrected < Distance Then
+            If AccCorrected < targetDeceleration Then
                 If brakecorrect >= MaxPress(AutobrakePosition + 4) Then
                     brakecorrect = MaxPress(AutobrakePosition + 4)
                 Else
@@ -334,7 +334,7 @@ Partial Friend Class Form1
     ''' Every radio button is wired here, and only the checked one runs its setter. CheckBox11 is
     ''' enabled only for the 747.
     ''' </summary>
-    Private Sub GroupBox1_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton1.Click, RadioButton2.Click, RadioButton3.Click, RadioButton4.Click, RadioButton5.Click, RadioButton6.Click, RadioButton7.Click, RadioButton8.Click
+    Private Sub RadioButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton1.Click, RadioButton2.Click, RadioButton3.Click, RadioButton4.Click, RadioButton5.Click, RadioButton6.Click, RadioButton7.Click, RadioButton8.Click
         If RadioButton1.Checked Then
             Set737()
         End If
@@ -623,7 +623,7 @@ Partial Friend Class Form1
     End Sub
 #End Region
 
-    Private Sub Timer1_Tick_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Log.Tick
+    Private Sub Log_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Log.Tick
         ' Debug Prgm Write to a textfile
 
         If ABActive = True Or rtoSet = True Or ManBrake = True Then

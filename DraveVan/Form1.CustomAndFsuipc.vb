@@ -716,7 +716,7 @@ Partial Class Form1
 
     End Sub
 
-    Private Sub Timer3_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TryFSUIPC.Tick
+    Private Sub TryFSUIPC_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TryFSUIPC.Tick
         If Connected = False Then
             OpenFSUIPC()
         End If
@@ -738,7 +738,7 @@ Partial Class Form1
         End Try
     End Sub
 
-    Private Sub Timer2_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FSUIPC.Tick
+    Private Sub FSUIPC_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FSUIPC.Tick
         If LowLevel < 4 Then
             LowLevel += 1
         Else
@@ -992,7 +992,7 @@ Partial Class Form1
 
     Public Function Brakepressure() As Byte
 
-        Dim targetSpeed As Single
+        Dim targetDeceleration As Single
 
         If ABActive Then
             ' Nothing converts to 0 for a Byte. When ABActive is false the function also falls
@@ -1002,14 +1002,14 @@ Partial Class Form1
             Braking = True
             ' The target deceleration is FeetperSecond/10, reduced by 6% per unit of
             ' Rain+RainType. Example: 70 with a sum of 2 gives 7 - 0.84 = 6.16.
-            targetSpeed = CType((((FeetperSecond((CType(TypeMode, Byte)), CType(AutoBrakeSwitch, Byte))) / 10) - ((FeetperSecond((CType(TypeMode, Byte)), CType(AutoBrakeSwitch, Byte))) / 10 * (CType((Rain + RainType), Byte) * 0.06))), Single)
+            targetDeceleration = CType((((FeetperSecond((CType(TypeMode, Byte)), CType(AutoBrakeSwitch, Byte))) / 10) - ((FeetperSecond((CType(TypeMode, Byte)), CType(AutoBrakeSwitch, Byte))) / 10 * (CType((Rain + RainType), Byte) * 0.06))), Single)
 
-            targetSpeed = targetSpeed * sloped(icaoCondition)
+            targetDeceleration = targetDeceleration * sloped(icaoCondition)
 
             ' brakecorrect moves one step per call, toward MaxPress while deceleration falls short
             ' of target and toward MinPress otherwise. If it is already past a bound, it snaps to
             ' that bound instead of stepping.
-            If AccCorrected < targetSpeed Then
+            If AccCorrected < targetDeceleration Then
                 If brakecorrect >= MaxPress(CType(AutoBrakeSwitch, Byte)) Then
                     brakecorrect = MaxPress(CType(AutoBrakeSwitch, Byte))
                 Else

@@ -522,10 +522,10 @@ Partial Friend Class Form1
         FSUIPCConnection.Close()
         ' Opens in append mode, so sessions accumulate in one file; the file is created if it does
         ' not exist yet.
-        Using LoGwriter As New StreamWriter(Path & "Log.txt", True)
-            LoGwriter.WriteLine(My.Computer.Clock.LocalTime.ToString & " --> Session closed")
-            LoGwriter.WriteLine("-----------------------------------")
-            LoGwriter.Close()
+        Using logWriter As New StreamWriter(Path & "Log.txt", True)
+            logWriter.WriteLine(My.Computer.Clock.LocalTime.ToString & " --> Session closed")
+            logWriter.WriteLine("-----------------------------------")
+            logWriter.Close()
         End Using
         Beep()
         ' CloseApp must finish all remaining cleanup. The End that follows stops the process at

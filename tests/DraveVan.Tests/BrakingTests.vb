@@ -4,17 +4,17 @@ Public Class BrakingTests
     Sub ConnectsRetriesAndReconnects()
         Using form = NewForm()
             File.Delete(SimFile)
-            Run(form, "Timer2_Tick")
+            Run(form, "FSUIPC_Tick")
             Assert.Contains("Connection lost", LogText())
-            Run(form, "Timer3_Tick")
+            Run(form, "TryFSUIPC_Tick")
             Assert.False(Field(form, "Connected"))
             Assert.True(form.TryFSUIPC.Enabled)
             File.WriteAllBytes(SimFile, New Byte(65535) {})
             Poke(&H3308, 8)
-            Run(form, "Timer3_Tick")
+            Run(form, "TryFSUIPC_Tick")
             Assert.True(form.FSUIPC.Enabled)
-            Run(form, "Timer2_Tick")
-            Run(form, "Timer2_Tick")
+            Run(form, "FSUIPC_Tick")
+            Run(form, "FSUIPC_Tick")
             Assert.Contains("Connected to FS-X", LogText())
             Assert.Equal("SELLAVEX Autobrake - by Example Publisher", Text.Encoding.ASCII.GetString(File.ReadAllBytes(SimFile), &H3380, 41))
         End Using
@@ -30,7 +30,7 @@ Public Class BrakingTests
             Assert.InRange(first, 61, 70)
             Assert.True(Peek(&HC01) > first)
             Assert.Equal(Peek(&HC01), Peek(&HC00))
-            Run(form, "Timer1_Tick_1")
+            Run(form, "Log_Tick")
             Assert.Contains(">>AB- ", LogText())
 
             Run(form, "AbActive_w_Throttle_Tick")
@@ -60,7 +60,7 @@ Public Class BrakingTests
             Fly(form, 3)
             Assert.True(Field(form, "rtoSet"))
             Assert.True(Peek(&HC00) >= 150)
-            Run(form, "Timer1_Tick_1")
+            Run(form, "Log_Tick")
             Assert.Contains(">>RTO- ", LogText())
         End Using
     End Sub
@@ -145,7 +145,7 @@ Public Class BrakingTests
             Assert.True(Field(form, "abDisarm"))
             Assert.Equal(98, Peek(&HC01))
             Assert.Equal(0, Peek(&HC00))
-            Run(form, "Timer1_Tick_1")
+            Run(form, "Log_Tick")
             Assert.Contains(">>MAN- ", LogText())
         End Using
     End Sub

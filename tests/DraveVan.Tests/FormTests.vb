@@ -30,7 +30,7 @@ Public Class FormTests
             Run(form, "FSUIPC_Setup_Click")
             Assert.True(form.Config_FSUIPC.Enabled)
             Poke(&H3416, 8000, 2)
-            Run(form, "Timer2_Tick")
+            Run(form, "FSUIPC_Tick")
             form.Prog737()
             Run(form, "Config_FSUIPC_Tick")
             Assert.Equal(200, form.ProgressBar7.Value)

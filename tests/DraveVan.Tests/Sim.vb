@@ -40,7 +40,7 @@ Module Sim
     ''' <summary>Polls of the simulator, each followed by a pass of the aircraft program that runs.</summary>
     Sub Fly(ByVal form As DraveVan.Form1, Optional ByVal passes As Integer = 1)
         For i = 1 To passes
-            Run(form, "Timer2_Tick")
+            Run(form, "FSUIPC_Tick")
             If form.Prog_737.Enabled Then Run(form, "Prog_737_Tick")
             If form.Prog_747.Enabled Then Run(form, "Prog_747_Tick")
             If form.Prog_320.Enabled Then Run(form, "Prog_320_Tick")
