@@ -575,11 +575,11 @@ Partial Friend Class Form1
         RadioButton8.Text = AcNameCustom(8)
         TextBox8.Text = AcNameCustom(TypeMode)
         ' Stored tenths are shown as units. For example, 65 is displayed as 6.5.
-        Label14.Text = CStr(CDbl(CStr(FeetperSecond(TypeMode, 0).ToString("f2"))) / 10)
-        Label18.Text = CStr(CDbl(CStr(FeetperSecond(TypeMode, 2).ToString("f2"))) / 10)
-        Label19.Text = CStr(CDbl(CStr(FeetperSecond(TypeMode, 3).ToString("f2"))) / 10)
-        Label20.Text = CStr(CDbl(CStr(FeetperSecond(TypeMode, 4).ToString("f2"))) / 10)
-        Label21.Text = CStr(CDbl(CStr(FeetperSecond(TypeMode, 5).ToString("f2"))) / 10)
+        Label14.Text = CStr(CDbl(FeetperSecond(TypeMode, 0).ToString("f2")) / 10)
+        Label18.Text = CStr(CDbl(FeetperSecond(TypeMode, 2).ToString("f2")) / 10)
+        Label19.Text = CStr(CDbl(FeetperSecond(TypeMode, 3).ToString("f2")) / 10)
+        Label20.Text = CStr(CDbl(FeetperSecond(TypeMode, 4).ToString("f2")) / 10)
+        Label21.Text = CStr(CDbl(FeetperSecond(TypeMode, 5).ToString("f2")) / 10)
         HScrollBar1.Value = FeetperSecond(TypeMode, 0)
         HScrollBar2.Value = FeetperSecond(TypeMode, 2)
         HScrollBar3.Value = FeetperSecond(TypeMode, 3)
@@ -604,11 +604,11 @@ Partial Friend Class Form1
     ''' </summary>
     Sub ResetCustomButton()
         TextBox8.Text = AcNameCustom(TypeMode)
-        Label14.Text = CStr("  - - -")
-        Label18.Text = CStr("  - - -")
-        Label19.Text = CStr("  - - -")
-        Label20.Text = CStr("  - - -")
-        Label21.Text = CStr("  - - -")
+        Label14.Text = "  - - -"
+        Label18.Text = "  - - -"
+        Label19.Text = "  - - -"
+        Label20.Text = "  - - -"
+        Label21.Text = "  - - -"
         VScrollBar1.Value = ToeBase
 
         HScrollBar1.Enabled = False

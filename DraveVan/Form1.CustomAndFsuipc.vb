@@ -139,8 +139,8 @@ Partial Class Form1
         ' start.
         If firstStart = False Then
             If My.Computer.Keyboard.CtrlKeyDown = True And My.Computer.Keyboard.AltKeyDown = True And CheckBox8.Checked = True Then
-                yPos = CType(Location.Y, Int16)
-                xPos = CType(Location.X, Int16)
+                yPos = Location.Y
+                xPos = Location.X
             End If
         End If
 
@@ -149,7 +149,7 @@ Partial Class Form1
         If CheckBox7.Checked = False Then
             ' Skid is simulated only on ground, above 15, with Rain+RainType above 2 and some
             ' braking. Otherwise both skid values are zeroed.
-            If OnGround = True And CType(Rain + RainType, Byte) > 2 AndAlso groundSpeed > 15 Then
+            If OnGround = True And Rain + RainType > 2 AndAlso groundSpeed > 15 Then
                 If (ABActive Or Brake1In) Or Brake2In Then
                     Skid.Start()
                 Else
@@ -348,7 +348,7 @@ Partial Class Form1
 
             ' rtoSet follows idle only above the type's RtoSpeed with no disarm. Below that speed
             ' it keeps its previous value.
-            If groundSpeed > RtoSpeed(CType(TypeMode, Byte)) AndAlso abDisarm = False Then rtoSet = idle
+            If groundSpeed > RtoSpeed(TypeMode) AndAlso abDisarm = False Then rtoSet = idle
 
             If RtoReset = False Then
 
@@ -524,13 +524,13 @@ Partial Class Form1
 
             ' AccDiff is measured deceleration minus target, times 10, kept within ±60 for the
             ' bars. Example: 7.0 against 6.16 gives 8.4.
-            AccDiff = CType(((AccCorrected - (((FeetperSecond((CType(TypeMode, Byte)), CType(AutoBrakeSwitch, Byte))) / 10) - ((FeetperSecond((CType(TypeMode, Byte)), CType(AutoBrakeSwitch, Byte))) / 10 * (CType((Rain + RainType), Byte) * 0.06)))) * 10), Single)
+            AccDiff = (AccCorrected - ((FeetperSecond(TypeMode, AutoBrakeSwitch) / 10) - (FeetperSecond(TypeMode, AutoBrakeSwitch) / 10 * ((Rain + RainType) * 0.06)))) * 10
             If AccDiff < -60 Then AccDiff = -60
             If AccDiff > 60 Then AccDiff = 60
 
         ElseIf ManBrake = True Then
 
-            AccDiff = CType(((AccCorrected - ((ToeBase / 10) - ((FeetperSecond((CType(TypeMode, Byte)), 1)) / 10 * (CType((Rain + RainType), Byte) * 0.06)))) * 10), Single)
+            AccDiff = (AccCorrected - ((ToeBase / 10) - (FeetperSecond(TypeMode, 1) / 10 * ((Rain + RainType) * 0.06)))) * 10
             If AccDiff < -60 Then AccDiff = -60
             If AccDiff > 60 Then AccDiff = 60
 
@@ -542,10 +542,10 @@ Partial Class Form1
 
 
         If AccDiff > 0 Then
-            ProgressBar4.Value = CType(AccDiff, Int32)
+            ProgressBar4.Value = AccDiff
             ProgressBar3.Value = 0
         Else
-            ProgressBar3.Value = CType(Math.Abs(AccDiff), Int32)
+            ProgressBar3.Value = Math.Abs(AccDiff)
             ProgressBar4.Value = 0
         End If
 
@@ -555,22 +555,22 @@ Partial Class Form1
                 If ABActive Then
                     ' Integer division then times 2 rounds down to an even value. Example: 137
                     ' becomes 136.
-                    ProgressBar1.Value = (CType(((brakePressL + LeftSkid) \ 2 * 2), Int32))
-                    ProgressBar2.Value = (CType(((brakePressR + RightSkid) \ 2 * 2), Int32))
+                    ProgressBar1.Value = (brakePressL + LeftSkid) \ 2 * 2
+                    ProgressBar2.Value = (brakePressR + RightSkid) \ 2 * 2
                 Else
                     If FSimVer = 8 Then
-                        ProgressBar1.Value = CType(leftPress, Int32)
-                        ProgressBar2.Value = CType(rightPress, Int32)
+                        ProgressBar1.Value = leftPress
+                        ProgressBar2.Value = rightPress
                     Else
-                        ProgressBar1.Value = CType(leftPress, Int32)
-                        ProgressBar2.Value = CType(rightPress, Int32)
+                        ProgressBar1.Value = leftPress
+                        ProgressBar2.Value = rightPress
                     End If
                 End If
             Else
                 ' With the parking brake, both bars show accumulator pressure. 520 \ 26 * 10 gives
                 ' 200.
-                ProgressBar1.Value = CType(Math.Abs(((AccuPress \ 26) * 10)), Int32)
-                ProgressBar2.Value = CType(Math.Abs(((AccuPress \ 26) * 10)), Int32)
+                ProgressBar1.Value = Math.Abs((AccuPress \ 26) * 10)
+                ProgressBar2.Value = Math.Abs((AccuPress \ 26) * 10)
             End If
         Else
             ProgressBar1.Value = 0
@@ -610,7 +610,7 @@ Partial Class Form1
             Label25.BackColor = Color.Black
         End If
 
-        Label28.Text = SwitchPos(CType(TypeMode, Byte), CType(AutoBrakeSwitch, Byte))
+        Label28.Text = SwitchPos(TypeMode, AutoBrakeSwitch)
         ' The display is floor(AccuPress*0.577)*10 psi. Example: 520 gives 30004 \ 100 * 10 = 3000
         ' psi.
         Label30.Text = CType((Math.Abs(CType((AccuPress * 57.7), Long) \ 100) * 10), String) + " psi"
@@ -823,7 +823,7 @@ Partial Class Form1
 
             If pmSys <> 0 Then
 
-                HydraulicB = CType(pmHyd2.Value, Int16)
+                HydraulicB = pmHyd2.Value
 
             Else
 
@@ -855,7 +855,7 @@ Partial Class Form1
 
             AcIAS = Convert.ToInt32(fsIAS.Value / 128)
 
-            AcWindSpeed = CType(fsWindSpeed.Value, Int16)
+            AcWindSpeed = fsWindSpeed.Value
 
             ' The round trip through "f2" keeps two decimals.
             AccelerationFS = CType(ZAcceleration.Value.ToString("f2"), Single)
@@ -895,9 +895,9 @@ Partial Class Form1
 
                 If RadioButton4.Checked = True Then
 
-                    AutoBrakeOutA.Value(2) = CBool(AutobrakePosition = 1)
-                    AutoBrakeOutA.Value(3) = CBool(AutobrakePosition = 2)
-                    AutoBrakeOutA.Value(4) = CBool(AutobrakePosition = 3)
+                    AutoBrakeOutA.Value(2) = (AutobrakePosition = 1)
+                    AutoBrakeOutA.Value(3) = (AutobrakePosition = 2)
+                    AutoBrakeOutA.Value(4) = (AutobrakePosition = 3)
 
                 End If
 
@@ -1002,7 +1002,7 @@ Partial Class Form1
             Braking = True
             ' The target deceleration is FeetperSecond/10, reduced by 6% per unit of
             ' Rain+RainType. Example: 70 with a sum of 2 gives 7 - 0.84 = 6.16.
-            targetDeceleration = CType((((FeetperSecond((CType(TypeMode, Byte)), CType(AutoBrakeSwitch, Byte))) / 10) - ((FeetperSecond((CType(TypeMode, Byte)), CType(AutoBrakeSwitch, Byte))) / 10 * (CType((Rain + RainType), Byte) * 0.06))), Single)
+            targetDeceleration = (FeetperSecond(TypeMode, AutoBrakeSwitch) / 10) - (FeetperSecond(TypeMode, AutoBrakeSwitch) / 10 * ((Rain + RainType) * 0.06))
 
             targetDeceleration = targetDeceleration * sloped(icaoCondition)
 
@@ -1010,14 +1010,14 @@ Partial Class Form1
             ' of target and toward MinPress otherwise. If it is already past a bound, it snaps to
             ' that bound instead of stepping.
             If AccCorrected < targetDeceleration Then
-                If brakecorrect >= MaxPress(CType(AutoBrakeSwitch, Byte)) Then
-                    brakecorrect = MaxPress(CType(AutoBrakeSwitch, Byte))
+                If brakecorrect >= MaxPress(AutoBrakeSwitch) Then
+                    brakecorrect = MaxPress(AutoBrakeSwitch)
                 Else
                     brakecorrect += 1
                 End If
             Else
-                If brakecorrect <= MinPress(CType(AutoBrakeSwitch, Byte)) Then
-                    brakecorrect = MinPress(CType(AutoBrakeSwitch, Byte))
+                If brakecorrect <= MinPress(AutoBrakeSwitch) Then
+                    brakecorrect = MinPress(AutoBrakeSwitch)
                 Else
                     brakecorrect -= 1
                 End If
@@ -1025,15 +1025,15 @@ Partial Class Form1
 
             ' Skid is subtracted per wheel and the result is clamped to 0..200. Example: base 80,
             ' correct 15, LeftSkid 16 and RightSkid -6 give 79 left and 101 right.
-            brakePressL = ((BasePress((CType(TypeMode, Byte)), CType(AutoBrakeSwitch, Byte))) + brakecorrect) - (LeftSkid)
-            brakePressR = ((BasePress((CType(TypeMode, Byte)), CType(AutoBrakeSwitch, Byte))) + brakecorrect) - (RightSkid)
+            brakePressL = (BasePress(TypeMode, AutoBrakeSwitch) + brakecorrect) - LeftSkid
+            brakePressR = (BasePress(TypeMode, AutoBrakeSwitch) + brakecorrect) - RightSkid
 
             If brakePressL < 0 Then brakePressL = 0
             If brakePressR < 0 Then brakePressR = 0
             If brakePressL >= 200 Then brakePressL = 200
             If brakePressR >= 200 Then brakePressR = 200
 
-            Return CType(brakePressL, Byte)
+            Return brakePressL
 
         End If
 
