@@ -34,7 +34,11 @@ Module Sim
     Sub Show(ByVal form As DraveVan.Form1)
         form.Show()
         Dim icao As Process = Field(form, "myProcess")
-        If Not icao.HasExited Then icao.Kill()
+        Try
+            If Not icao.HasExited Then icao.Kill()
+        Catch ex As InvalidOperationException
+            ' It closed itself in between: no code file stands beside it.
+        End Try
     End Sub
 
     ''' <summary>Polls of the simulator, each followed by a pass of the aircraft program that runs.</summary>
