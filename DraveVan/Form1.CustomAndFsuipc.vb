@@ -753,7 +753,7 @@ Partial Class Form1
             If fsuipcRegistered = False Then
                 ' This is checked only until it first succeeds. When bit 2 is clear, axis usage is
                 ' forced on and the switch options are locked.
-                If FSUIPCReg.Value(2) = False Then
+                If FSUIPCReg.Value(BitNumber.Bit2) = False Then
                     fsuipcRegistered = True
                     FSUIPC_Setup.Enabled = False
                     CheckBox13.Checked = False
@@ -785,7 +785,7 @@ Partial Class Form1
             End If
 
             If firstSet = True Then
-                fsDisconnectAxis2.Value(0) = True
+                fsDisconnectAxis2.Value(BitNumber.Bit0) = True
                 firstSet = False
             End If
 
@@ -802,16 +802,16 @@ Partial Class Form1
                 leftAxisInput = fsLeftBrakeAxis.Value
                 rightAxisInput = fsRightBrakeAxis.Value
             Else
-                Brake1In = AutoBrakeInA.Value(0)
-                Brake2In = AutoBrakeInA.Value(1)
+                Brake1In = AutoBrakeInA.Value(BitNumber.Bit0)
+                Brake2In = AutoBrakeInA.Value(BitNumber.Bit1)
 
             End If
 
             leftToePress = LToeBrake.Value
             rightToePress = RToeBrake.Value
 
-            AutoBrakeOutA.Value(0) = abDisarm
-            AutoBrakeOutA.Value(1) = antiSkidLight
+            AutoBrakeOutA.Value(BitNumber.Bit0) = abDisarm
+            AutoBrakeOutA.Value(BitNumber.Bit1) = antiSkidLight
 
             CpView = View.Value
             fsDirection = Direction.Value
@@ -895,9 +895,9 @@ Partial Class Form1
 
                 If RadioButton4.Checked = True Then
 
-                    AutoBrakeOutA.Value(2) = (AutobrakePosition = 1)
-                    AutoBrakeOutA.Value(3) = (AutobrakePosition = 2)
-                    AutoBrakeOutA.Value(4) = (AutobrakePosition = 3)
+                    AutoBrakeOutA.Value(BitNumber.Bit2) = (AutobrakePosition = 1)
+                    AutoBrakeOutA.Value(BitNumber.Bit3) = (AutobrakePosition = 2)
+                    AutoBrakeOutA.Value(BitNumber.Bit4) = (AutobrakePosition = 3)
 
                 End If
 
@@ -914,14 +914,14 @@ Partial Class Form1
             End If
 
             If disconCounter = 10 Then
-                fsDisconnectAxis.Value(0) = True
-                fsDisconnectAxis.Value(1) = True
+                fsDisconnectAxis.Value(BitNumber.Bit0) = True
+                fsDisconnectAxis.Value(BitNumber.Bit1) = True
             End If
 
             If ReCon = True Then
 
-                fsDisconnectAxis.Value(0) = False
-                fsDisconnectAxis.Value(1) = False
+                fsDisconnectAxis.Value(BitNumber.Bit0) = False
+                fsDisconnectAxis.Value(BitNumber.Bit1) = False
                 SendMsg.Value = 6                       'send a message to the FS main window
                 fsMessage.Value = "SELLAVEX Autobrake - Closed"
                 ReCon = False
