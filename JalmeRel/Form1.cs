@@ -19,22 +19,22 @@ namespace JalmeRel {
         private int fsVer2 = 12;
         private string[] fsVersion = new string[] { "???", "FS-98", "FS-2000", "CFS-2", "CFS-1", "FLY", "FS-2002", "FS-2004", "FS-X", "ESP", "???", "???", "???" };
         private string[,] airport = new string[351, 1400];
-        private double[,] north = new double[351, 1400];
-        private double[,] west = new double[351, 1400];
+        private double[,] airportLat = new double[351, 1400];
+        private double[,] airportLon = new double[351, 1400];
         private Offset<short> fsVersionx = new Offset<short>(0x3308);
         private Offset<BitArray> fsuipcReg = new Offset<BitArray>(0x330C, 2);
         private Offset<string> fsMessage = new Offset<string>(0x3380, 128);
         private Offset<short> sendMsg = new Offset<short>(0x32FA);
         private byte fileExist;
-        private short a;
-        private short aError;
+        private short icaoSlot;
+        private short lineNumber;
         private Offset<byte> brakeFactor = new Offset<byte>(0x7934);
         private double lat;
         private double lon;
         private Offset<long> latFS = new Offset<long>(0x560);
         private Offset<long> lonFS = new Offset<long>(0x568);
         private int airNum;
-        private int codes;
+        private int latRow;
         private bool lowAlt;
         private string line1;
         private short icaoMax;
@@ -204,9 +204,9 @@ namespace JalmeRel {
                     FSUIPC.Stop();
                     FSUIPCConnection.Close();
                     TryFSUIPC.Start();
-                    TextWriter b = new StreamWriter(path + "ICAOLog.txt", true);
-                    b.WriteLine(DateTime.Now + " --> Connection lost");
-                    b.Close();
+                    TextWriter writeLog = new StreamWriter(path + "ICAOLog.txt", true);
+                    writeLog.WriteLine(DateTime.Now + " --> Connection lost");
+                    writeLog.Close();
                 }
                 else {
                     throw fsex;
@@ -218,9 +218,9 @@ namespace JalmeRel {
                 FSUIPC.Stop();
                 FSUIPCConnection.Close();
                 TryFSUIPC.Start();
-                TextWriter b = new StreamWriter(path + "ICAOLog.txt", true);
-                b.WriteLine(DateTime.Now + " --> Connection lost");
-                b.Close();
+                TextWriter writeLog = new StreamWriter(path + "ICAOLog.txt", true);
+                writeLog.WriteLine(DateTime.Now + " --> Connection lost");
+                writeLog.Close();
             }
         }
 
@@ -243,15 +243,15 @@ namespace JalmeRel {
 
             // Airport rows are grouped by whole latitude degrees; southern latitudes are shifted
             // by 200 so rows 0..90 hold north and 200..290 hold south, e.g. -33.9 gives row 233.
-            if (lat >= 0) codes = (int)Math.Abs(lat); else {
-                codes = (int)Math.Abs(lat);
-                codes += 200;
+            if (lat >= 0) latRow = (int)Math.Abs(lat); else {
+                latRow = (int)Math.Abs(lat);
+                latRow += 200;
             }
 
             if (lowAlt) {
                 // The box of about ±0.042 degrees around the stored airport point counts as being
                 // at that airport; otherwise one candidate per tick is tried.
-                if (lat < north[codes, airNum] + 0.042 && lat > north[codes, airNum] - 0.042 && lon < west[codes, airNum] + 0.042 && lon > west[codes, airNum] - 0.042) icaoText = airport[codes, airNum]; else {
+                if (lat < airportLat[latRow, airNum] + 0.042 && lat > airportLat[latRow, airNum] - 0.042 && lon < airportLon[latRow, airNum] + 0.042 && lon > airportLon[latRow, airNum] - 0.042) icaoText = airport[latRow, airNum]; else {
                     icaoText = "NC";
                     // Only one airport slot is tested per tick, so finding the current airport may
                     // take as many ticks as the row has entries.
@@ -259,7 +259,7 @@ namespace JalmeRel {
                     if (airNum > 1400) airNum = 1;
                     // A zero latitude marks the end of filled entries in a row, so the scan
                     // restarts at slot 1 rather than walking empty slots.
-                    if (north[codes, airNum] == 0) airNum = 1;
+                    if (airportLat[latRow, airNum] == 0) airNum = 1;
                 }
             }
             else icaoText = "NC";
@@ -336,10 +336,10 @@ namespace JalmeRel {
         /// </summary>
         private void sloped_Reader() {
 
-            a = 0;
-            // aError starts at 2 so that after its increment it matches the file line number,
+            icaoSlot = 0;
+            // lineNumber starts at 2 so that after its increment it matches the file line number,
             // counting both header lines.
-            aError = 2;
+            lineNumber = 2;
             string check = "??";
             string lastLine = "??";
             TextReader read = null;
@@ -353,42 +353,42 @@ namespace JalmeRel {
                 read.ReadLine();
                 read.ReadLine();
                 do {
-                    a++;
+                    icaoSlot++;
 
                     line1 = read.ReadLine();
                     check = line1;
 
                     if (line1.ToUpper() != "CLOSE") {
                         try {
-                            aError++;
+                            lineNumber++;
                             // Consecutive lines for the same ICAO share one slot, so all runways
                             // of an airport must be listed together; a repeat further down gets a
                             // new slot.
-                            if (line1.Substring(0, line1.IndexOf(",")) == icao[a-1]) a--;  // if doubled
+                            if (line1.Substring(0, line1.IndexOf(",")) == icao[icaoSlot-1]) icaoSlot--;  // if doubled
 
-                            icao[a] = line1.Substring(0, line1.IndexOf(","));
+                            icao[icaoSlot] = line1.Substring(0, line1.IndexOf(","));
                             line1 = line1.Remove(0, line1.IndexOf(",") + 1);
                             // Both the runway and the factor must be exactly two digits; the
                             // runway indexes dirFactor columns 0..36, and a higher value throws
                             // into the per-line handler.
                             dir = Convert.ToByte(line1.Substring(0, 2));
                             line1 = line1.Remove(0, 3);
-                            dirFactor[a, dir] = Convert.ToByte(line1.Substring(0, 2));
+                            dirFactor[icaoSlot, dir] = Convert.ToByte(line1.Substring(0, 2));
                         }
                         catch {
-                            if (line1 == "" || line1.Contains(" ")) MessageBox.Show("Read Error in ICAO.txt file! \nThe following line contains a SPACE or is empty!\n\nCheck first the following line (Line number: " + aError + ")\n --> " + check, "File Info", MessageBoxButtons.OK, MessageBoxIcon.Error);
+                            if (line1 == "" || line1.Contains(" ")) MessageBox.Show("Read Error in ICAO.txt file! \nThe following line contains a SPACE or is empty!\n\nCheck first the following line (Line number: " + lineNumber + ")\n --> " + check, "File Info", MessageBoxButtons.OK, MessageBoxIcon.Error);
                             else {
                                 lastLine = check;
-                                MessageBox.Show("Read Error in ICAO.txt file! \nCheck ICAO.txt file for correct format\nICAO,XX,YY    XX=RWY / YY=Factor.\n\nCheck first the following line (Line number: " + aError + ")\n --> " + check, "File Info", MessageBoxButtons.OK, MessageBoxIcon.Error);
+                                MessageBox.Show("Read Error in ICAO.txt file! \nCheck ICAO.txt file for correct format\nICAO,XX,YY    XX=RWY / YY=Factor.\n\nCheck first the following line (Line number: " + lineNumber + ")\n --> " + check, "File Info", MessageBoxButtons.OK, MessageBoxIcon.Error);
                             }
                         }
                     }
                 }
                 while (line1.ToUpper() != "CLOSE");
                 read.Close();
-                // a has already been advanced past the CLOSE line, so icaoMax is the last filled
+                // icaoSlot has already been advanced past the CLOSE line, so icaoMax is the last filled
                 // slot.
-                icaoMax = a;
+                icaoMax = icaoSlot;
                 icaoMax--;
             }
             catch (FileNotFoundException) {
@@ -400,8 +400,8 @@ namespace JalmeRel {
             catch (FileLoadException se) {
                 MessageBox.Show(se.Message, "File Info", MessageBoxButtons.OK);
             }
-            catch (FieldAccessException Ferehler) {
-                MessageBox.Show(Ferehler.Message + "\nICAO Error!", progName, MessageBoxButtons.OK, MessageBoxIcon.Error);
+            catch (FieldAccessException fieldError) {
+                MessageBox.Show(fieldError.Message + "\nICAO Error!", progName, MessageBoxButtons.OK, MessageBoxIcon.Error);
             }
             catch (DirectoryNotFoundException) {
                 TextWriter logWrite = new StreamWriter(path + "Log.txt", true);
@@ -413,10 +413,10 @@ namespace JalmeRel {
             catch {
                 // The placeholder gives a runway 10 factor of 10, which the file header defines as
                 // the neutral value.
-                icao[a] = "XXXX";
-                dirFactor[a,10] = 10;
+                icao[icaoSlot] = "XXXX";
+                dirFactor[icaoSlot,10] = 10;
                 read?.Close();
-                MessageBox.Show("Fatal Read Error in ICAO.txt file! \nThe last line has to be CLOSE\n\nCheck first the following line (Line number: " + aError + ")\n --> " + lastLine, "File Info", MessageBoxButtons.OK, MessageBoxIcon.Error);
+                MessageBox.Show("Fatal Read Error in ICAO.txt file! \nThe last line has to be CLOSE\n\nCheck first the following line (Line number: " + lineNumber + ")\n --> " + lastLine, "File Info", MessageBoxButtons.OK, MessageBoxIcon.Error);
             }
         }
 
@@ -457,29 +457,29 @@ namespace JalmeRel {
             slope.WriteLine("CLOSE");
             slope.Close();
 
-            a = 0;
+            icaoSlot = 0;
             TextReader reader = new StreamReader(path + "Config\\" + "ICAO.txt");
             reader.ReadLine();
             reader.ReadLine();
             do {
-                a++;
+                icaoSlot++;
 
                 line1 = reader.ReadLine();
 
                 if (line1.ToUpper() != "CLOSE") {
 
-                    if (line1.Substring(0, line1.IndexOf(",")) == icao[a-1]) a--;  // if doubled
+                    if (line1.Substring(0, line1.IndexOf(",")) == icao[icaoSlot-1]) icaoSlot--;  // if doubled
 
-                    icao[a] = line1.Substring(0, line1.IndexOf(","));
+                    icao[icaoSlot] = line1.Substring(0, line1.IndexOf(","));
                     line1 = line1.Remove(0, line1.IndexOf(",") + 1);
                     dir = Convert.ToByte(line1.Substring(0, 2));
                     line1 = line1.Remove(0, 3);
-                    dirFactor[a, dir] = Convert.ToByte(line1.Substring(0, 2));
+                    dirFactor[icaoSlot, dir] = Convert.ToByte(line1.Substring(0, 2));
                 }
             }
             while (line1.ToUpper() != "CLOSE");
             reader.Close();
-            icaoMax = a;
+            icaoMax = icaoSlot;
             icaoMax--;
 
             System.Media.SystemSounds.Exclamation.Play();
@@ -539,8 +539,8 @@ namespace JalmeRel {
         /// </summary>
         private void airportData(string file) {
             Array.Clear(airport, 0, airport.Length);
-            Array.Clear(north, 0, north.Length);
-            Array.Clear(west, 0, west.Length);
+            Array.Clear(airportLat, 0, airportLat.Length);
+            Array.Clear(airportLon, 0, airportLon.Length);
             foreach (string line in File.ReadAllLines(path + "Config\\" + file)) {
                 string[] field = line.Split(',');
                 if (field.Length < 3) continue;
@@ -550,8 +550,8 @@ namespace JalmeRel {
                 while (slot < 1399 && airport[row, slot] != null) slot++;
                 if (slot == 1399) continue;
                 airport[row, slot] = field[0];
-                north[row, slot] = latitude;
-                west[row, slot] = double.Parse(field[2], System.Globalization.CultureInfo.InvariantCulture);
+                airportLat[row, slot] = latitude;
+                airportLon[row, slot] = double.Parse(field[2], System.Globalization.CultureInfo.InvariantCulture);
             }
         }
 

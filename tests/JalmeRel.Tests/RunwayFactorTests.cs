@@ -19,7 +19,7 @@ namespace JalmeRel.Tests {
                 Assert.Equal("FSUIPC Okay", form.label1.Text);
                 Assert.Equal("EDDL", Field<string[,]>(form, "airport")[51, 1]);
                 Assert.Equal("YSSY", Field<string[,]>(form, "airport")[233, 1]);
-                Assert.Equal(-33.9461, Field<double[,]>(form, "north")[233, 1]);
+                Assert.Equal(-33.9461, Field<double[,]>(form, "airportLat")[233, 1]);
                 Poke(0x3308, 6, 2);
                 Run(form, "FSUIPC_Tick_1");
                 Assert.Equal("No FS9 or FSX identified !", form.label1.Text);
