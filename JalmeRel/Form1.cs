@@ -438,8 +438,7 @@ namespace JalmeRel {
         /// </summary>
         private void sloped_Writer() {
 
-            bool folder = Directory.Exists(path + "config\\");
-            if (!folder) Directory.CreateDirectory(path + "config\\");
+            if (!Directory.Exists(path + "config\\")) Directory.CreateDirectory(path + "config\\");
 
             TextWriter slope = new StreamWriter(path + "Config\\ICAO.txt");
             slope.WriteLine("[ICAO],[direction],[factor] --> factor 10=norm, 01-09=bad/sloped negative, 11-20=good/sloped positive");
