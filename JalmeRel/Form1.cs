@@ -386,8 +386,8 @@ namespace JalmeRel {
                 }
                 while (line1.ToUpper() != "CLOSE");
                 read.Close();
-                // icaoSlot has already been advanced past the CLOSE line, so icaoMax is the last filled
-                // slot.
+                // icaoSlot has already been advanced past the CLOSE line, so icaoMax is the last
+                // filled slot.
                 icaoMax = icaoSlot;
                 icaoMax--;
             }
